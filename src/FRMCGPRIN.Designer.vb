@@ -1,0 +1,49 @@
+Partial Class FRMCGPRIN
+    Inherits SytaVan.FRM__CHIL
+
+    Public WithEvents edDiff As SytaVan.NTSTextBoxNum
+    Public WithEvents edTotAvere As SytaVan.NTSTextBoxNum
+    Public WithEvents lbCompiva As SytaVan.NTSLabel
+    Public WithEvents lbComplaf As SytaVan.NTSLabel
+    Public WithEvents lbTotivalabel As SytaVan.NTSLabel
+    Public WithEvents lbTotImplabel As SytaVan.NTSLabel
+    Public WithEvents grContr As SytaVan.NTSGrid
+    Public WithEvents grvContr As SytaVan.NTSGridView
+    Public WithEvents pnIVA As SytaVan.NTSPanel
+    Public WithEvents tlbMenuRegistrazione As SytaVan.NTSBarSubItem
+    Public WithEvents tlbCambioDitta As SytaVan.NTSBarMenuItem
+    Public WithEvents tlbApridaNumprot As SytaVan.NTSBarMenuItem
+    Public WithEvents tlbPVR As SytaVan.NTSBarMenuItem
+    Public WithEvents tlbZoomRecenti As SytaVan.NTSBarMenuItem
+    Public WithEvents tlbZoomStanziamenti As SytaVan.NTSBarMenuItem
+    Public WithEvents tlbSeqsuccessiva As SytaVan.NTSBarMenuItem
+    Public WithEvents tlbSelezScad As SytaVan.NTSBarMenuItem
+    Public WithEvents tlbCalcolaSaldo As SytaVan.NTSBarMenuItem
+    Public WithEvents tlbRitenute As SytaVan.NTSBarMenuItem
+    Public WithEvents tlbCespiti As SytaVan.NTSBarMenuItem
+    Public WithEvents tlbIntrastat As SytaVan.NTSBarMenuItem
+    Public WithEvents tlbAddIvaInd As SytaVan.NTSBarMenuItem
+    Public WithEvents tlbDatiDitta As SytaVan.NTSBarMenuItem
+    Public WithEvents tlbLiqui As SytaVan.NTSBarMenuItem
+    Public WithEvents tlbGiroIvaIndAutom As SytaVan.NTSBarMenuItem
+    Public WithEvents tlbOle As SytaVan.NTSBarMenuItem
+    Public WithEvents tlbIntegr As SytaVan.NTSBarButtonItem
+    Public WithEvents tlbValuta As SytaVan.NTSBarButtonItem
+    Public WithEvents tlbNavigazione As SytaVan.NTSBarButtonItem
+    Public WithEvents tlbRecordCancellaContr As SytaVan.NTSBarButtonItem
+    Public WithEvents tlbRecordRipristinaContr As SytaVan.NTSBarButtonItem
+    Public WithEvents tlbRecordCancellaIva As SytaVan.NTSBarButtonItem
+    Public WithEvents tlbApri As SytaVan.NTSBarButtonItem
+    Public WithEvents pn_conto As SytaVan.NTSGridColumn
+    Public WithEvents xx_conto As SytaVan.NTSGridColumn
+    Public WithEvents pn_dareval As SytaVan.NTSGridColumn
+    Public WithEvents pn_darave As SytaVan.NTSGridColumn
+    Public WithEvents xx_impvalda As SytaVan.NTSGridColumn
+    Public WithEvents xx_importoda As SytaVan.NTSGridColumn
+    Public WithEvents pn_descr As SytaVan.NTSGridColumn
+    Public WithEvents pn_datini As SytaVan.NTSGridColumn
+    Public WithEvents pn_datfin As SytaVan.NTSGridColumn
+    Public WithEvents pn_dtvaluta As SytaVan.NTSGridColumn
+    Public WithEvents pn_controp As SytaVan.NTSGridColumn
+    Public WithEvents xx_descontrop As SytaVan.NTSGridColumn
+End Class
