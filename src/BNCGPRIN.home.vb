@@ -32,6 +32,8 @@ Partial Public Class FRMCGPRIN
 		MyBase.Dispose(disposing)
 	End Sub
 
+	Private components As System.ComponentModel.IContainer
+
 	''' <summary>
 	''' Field initializers run right after MyBase.New, so these objects exist before the constructor
 	''' body and start out as non-Nothing on every new form.
@@ -90,12 +92,12 @@ Partial Public Class FRMCGPRIN
 	''' Being WithEvents, any Handles-clause handlers follow whichever control is assigned here, so
 	''' reassigning the field moves the event wiring with it.
 	''' </summary>
-	Public WithEvents SolnonexBarManager1 As SOLNONEXBarManager
+	Public WithEvents NtsBarManager1 As NTSBarManager
 
 
-	Public WithEvents tlbMain As SOLNONEXBar
+	Public WithEvents tlbMain As NTSBar
 
-	Public WithEvents tlbCancella As SOLNONEXBarButtonItem
+	Public WithEvents tlbCancella As NTSBarButtonItem
 
 	Public WithEvents barDockControlTop As DevExpress.XtraBars.BarDockControl
 
@@ -105,50 +107,50 @@ Partial Public Class FRMCGPRIN
 
 	Public WithEvents barDockControlRight As DevExpress.XtraBars.BarDockControl
 
-	Public WithEvents tlbGuida As SOLNONEXBarButtonItem
+	Public WithEvents tlbGuida As NTSBarButtonItem
 
-	Public WithEvents tlbEsci As SOLNONEXBarButtonItem
+	Public WithEvents tlbEsci As NTSBarButtonItem
 
-	Public WithEvents tlbImpostaStampante As SOLNONEXBarButtonItem
+	Public WithEvents tlbImpostaStampante As NTSBarButtonItem
 
-	Public WithEvents MI_ALIQIVA As SOLNONEXGridColumn
+	Public WithEvents MI_ALIQIVA As NTSGridColumn
 
-	Public WithEvents MI_TIPACQ As SOLNONEXGridColumn
+	Public WithEvents MI_TIPACQ As NTSGridColumn
 
-	Public WithEvents MI_INDETR As SOLNONEXGridColumn
+	Public WithEvents MI_INDETR As NTSGridColumn
 
-	Public WithEvents mi_codagr As SOLNONEXGridColumn
+	Public WithEvents mi_codagr As NTSGridColumn
 
-	Public WithEvents mi_flcee As SOLNONEXGridColumn
+	Public WithEvents mi_flcee As NTSGridColumn
 
-	Public WithEvents mi_flrsm1 As SOLNONEXGridColumn
+	Public WithEvents mi_flrsm1 As NTSGridColumn
 
-	Public WithEvents mi_flrsm2 As SOLNONEXGridColumn
+	Public WithEvents mi_flrsm2 As NTSGridColumn
 
-	Public WithEvents mi_mista As SOLNONEXGridColumn
+	Public WithEvents mi_mista As NTSGridColumn
 
-	Public WithEvents mi_codforf As SOLNONEXGridColumn
+	Public WithEvents mi_codforf As NTSGridColumn
 
-	Public WithEvents mi_topagr As SOLNONEXGridColumn
+	Public WithEvents mi_topagr As NTSGridColumn
 
 
-	Public WithEvents pnDocumento As SOLNONEXPanel
+	Public WithEvents pnDocumento As NTSPanel
 
-	Public WithEvents lbEscomplabel As SOLNONEXLabel
+	Public WithEvents lbEscomplabel As NTSLabel
 
-	Public WithEvents lbDatreg As SOLNONEXLabel
+	Public WithEvents lbDatreg As NTSLabel
 
-	Public WithEvents lbCausalelabel As SOLNONEXLabel
+	Public WithEvents lbCausalelabel As NTSLabel
 
-	Public WithEvents lbCausale As SOLNONEXLabel
+	Public WithEvents lbCausale As NTSLabel
 
-	Public WithEvents lbDitta As SOLNONEXLabel
+	Public WithEvents lbDitta As NTSLabel
 
-	Public WithEvents cmdDescr As SOLNONEXButton
+	Public WithEvents cmdDescr As NTSButton
 
-	Public WithEvents lbDescrlabel As SOLNONEXLabel
+	Public WithEvents lbDescrlabel As NTSLabel
 
-	Public WithEvents lbNumdoc As SOLNONEXLabel
+	Public WithEvents lbNumdoc As NTSLabel
 
 #End Region
 

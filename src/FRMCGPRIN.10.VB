@@ -142,7 +142,7 @@ Partial Public Class FRMCGPRIN
             LeggiDatiDitta()
             If oCallParams IsNot Nothing Then
 
-                If Left(oCallParams.strParam, 4) = "APRI" Then
+                If Strings.Left(oCallParams.strParam, 4) = "APRI" Then
                     cbEscomp.SelectedValue = "C"
                     edDatreg.Text = NTSCDate(Mid$(oCallParams.strParam, 6, 10).Trim()).ToShortDateString
                     If oCallParams.strParam.Length > 22 Then
@@ -302,7 +302,7 @@ Partial Public Class FRMCGPRIN
             tlbRiproponiCausaleNewReg.Down = oMenu.GetSettingBus("BSCGPRIN", "RECENT", ".", "RiproponiCausaleNewReg", "0", " ", "0")
 
             If oCallParams IsNot Nothing Then
-                If Left(oCallParams.strParam, 4) = "APRI" Then
+                If Strings.Left(oCallParams.strParam, 4) = "APRI" Then
 
                     Exit Sub
                 End If

@@ -8,11 +8,11 @@ Partial Public Class FRMCGPRIN
   ''bSelScadFase2 serve per evidenziare il momento in cui si è lanciata la selezione degli scadenziari (Fase2) e quindi il BeforeLeaveRow non va lanciato
   ''bNuovoDaScad serve a distinguere il comando 'Nuovo' eseguito dal pulsante della toolbar oppure esternamente (in fase di pagamento)
 
-  Public WithEvents tlbSalva As SOLNONEXBarButtonItem
-  Public WithEvents tlbRipristina As SOLNONEXBarButtonItem
-  Public WithEvents cbEscomp As SOLNONEXComboBox
-  Public WithEvents edNumreg As SOLNONEXTextBoxNum
-  Public WithEvents edDatreg As SOLNONEXTextBoxData
+  Public WithEvents tlbSalva As NTSBarButtonItem
+  Public WithEvents tlbRipristina As NTSBarButtonItem
+  Public WithEvents cbEscomp As NTSComboBox
+  Public WithEvents edNumreg As NTSTextBoxNum
+  Public WithEvents edDatreg As NTSTextBoxData
 
   Public Overridable Function SelScad(ByVal bDaDist As Boolean, ByVal bDaPt As Boolean, ByVal bDaMav As Boolean, ByVal bDaPvr As Boolean, ByVal bZoomAcconti As Boolean, ByVal bDaDistRiba As Boolean) As Boolean
 
@@ -80,7 +80,7 @@ Partial Public Class FRMCGPRIN
 
       Me.Cursor = Cursors.WaitCursor
       ' Selezione del cliente e del tipo di contropartita
-      bRet = oClePrin.SelezScadFase1(grvContr.SOLNONEXGetCurrentDataRow, bDaDist, bDaPt, bDaMav, bDaPvr, nEser, nProvv, nCausale, dsPagam, strTableIn, strntPattern, bZoomAcconti, bDaDistRiba)
+      bRet = oClePrin.SelezScadFase1(grvContr.NTSGetCurrentDataRow, bDaDist, bDaPt, bDaMav, bDaPvr, nEser, nProvv, nCausale, dsPagam, strTableIn, strntPattern, bZoomAcconti, bDaDistRiba)
       Me.Cursor = Cursors.Default
 
       If strntPattern <> "" Then
@@ -98,7 +98,7 @@ Partial Public Class FRMCGPRIN
       If (bDaPt = True) And (oClePrin.LogError = True) Then
         If oApp.MsgBoxInfoYesNo_DefYes(oApp.Tr(Me, 128097046749282358, "Esistono dei messaggi nel file di log. Visualizzare il file?")) _
         = System.Windows.Forms.DialogResult.Yes Then
-          SOLNONEXProcessStart("notepad", oClePrin.LogFileName)
+          NTSProcessStart("notepad", oClePrin.LogFileName)
         End If
       End If
 
@@ -128,9 +128,9 @@ Partial Public Class FRMCGPRIN
         cldp.dPar2 = 0
 
 
-        If grvContr.SOLNONEXGetCurrentDataRow IsNot Nothing Then
-          nConto = NTSCInt(grvContr.SOLNONEXGetCurrentDataRow.Item("pn_conto"))
-          strConto = NTSCStr(grvContr.SOLNONEXGetCurrentDataRow.Item("xx_conto"))
+        If grvContr.NTSGetCurrentDataRow IsNot Nothing Then
+          nConto = NTSCInt(grvContr.NTSGetCurrentDataRow.Item("pn_conto"))
+          strConto = NTSCStr(grvContr.NTSGetCurrentDataRow.Item("xx_conto"))
         End If
 
 
@@ -213,7 +213,7 @@ Partial Public Class FRMCGPRIN
       bSelScadFase2 = True
 
       Me.Cursor = Cursors.WaitCursor
-      oClePrin.SelezScadFase2(grvContr.SOLNONEXGetCurrentDataRow, bCgPianeScad_TipoGest, nEser, nProvv, nCausale, dsPagam, strTableIn, strntPattern, NTSCInt(cldp.dPar1), NTSCInt(cldp.dPar2), CBool(cldp.strPar1), CBool(cldp.strPar2), NTSCInt(cldp.dPar3), NTSCDec(cldp.dPar4), bZoomAcconti, bDaDistRiba)
+      oClePrin.SelezScadFase2(grvContr.NTSGetCurrentDataRow, bCgPianeScad_TipoGest, nEser, nProvv, nCausale, dsPagam, strTableIn, strntPattern, NTSCInt(cldp.dPar1), NTSCInt(cldp.dPar2), CBool(cldp.strPar1), CBool(cldp.strPar2), NTSCInt(cldp.dPar3), NTSCDec(cldp.dPar4), bZoomAcconti, bDaDistRiba)
 
       bSelScadFase2 = False
 
@@ -280,7 +280,7 @@ Partial Public Class FRMCGPRIN
       '.Controllo se devo lanciare la funzione L181
       '.---------------------------------------------------------- 
 
-      T = SOLNONEXNewFormModal("FRMCGUSAT")
+      T = NTSNewFormModal("FRMCGUSAT")
       ' The dialog works on the same oClePrin and on the header DataSet dsPrin, so whatever it
       ' changes is seen by this form.
       T.oclePrin = oClePrin
@@ -464,9 +464,9 @@ Partial Public Class FRMCGPRIN
       ' With no number typed, the date and number come from the current row of the visible filter
       ' grid.
       If (NTSCInt(edNumreg.Text) = 0) And fmFilt.Visible Then
-        If Not grvFilt.SOLNONEXGetCurrentDataRow Is Nothing Then
-          edDatreg.Text = NTSCDate(grvFilt.SOLNONEXGetCurrentDataRow.Item("xpn_datreg")).ToShortDateString
-          edNumreg.Text = grvFilt.SOLNONEXGetCurrentDataRow.Item("xpn_numreg").ToString
+        If Not grvFilt.NTSGetCurrentDataRow Is Nothing Then
+          edDatreg.Text = NTSCDate(grvFilt.NTSGetCurrentDataRow.Item("xpn_datreg")).ToShortDateString
+          edNumreg.Text = grvFilt.NTSGetCurrentDataRow.Item("xpn_numreg").ToString
         End If
       End If
 
@@ -498,7 +498,7 @@ Partial Public Class FRMCGPRIN
       cbEscomp.SelectedValue = "C" ''setta C in modo da visualizzare tutte le registrazioni
 
       ''-apro la maschera di selezione estremi documento
-      T = SOLNONEXNewFormModal("FRMCGSPRO")
+      T = NTSNewFormModal("FRMCGSPRO")
       T.Init(oMenu, CType(Nothing, CLE__CLDP), DittaCorrente, Nothing)
       T.ShowDialog()
 

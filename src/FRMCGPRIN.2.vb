@@ -15,14 +15,14 @@ Partial Public Class FRMCGPRIN
     Public nVisSaldoConto As Integer
 
 #Region " Controlli Automatici "
-    Public WithEvents edCausale As SOLNONEXTextBoxNum
-    Public WithEvents lbFiltCauc As SytaVan.SOLNONEXLabel
-    Public WithEvents edFiltConto As SytaVan.SOLNONEXTextBoxNum
-    Public WithEvents lbFiltDate As SytaVan.SOLNONEXLabel
-    Public WithEvents edFiltDataDa As SytaVan.SOLNONEXTextBoxData
-    Public WithEvents edFiltCauc As SytaVan.SOLNONEXTextBoxNum
-    Public WithEvents cbFiltTipo As SytaVan.SOLNONEXComboBox
-    Public WithEvents edFiltDataA As SytaVan.SOLNONEXTextBoxData
+    Public WithEvents edCausale As NTSTextBoxNum
+    Public WithEvents lbFiltCauc As SytaVan.NTSLabel
+    Public WithEvents edFiltConto As SytaVan.NTSTextBoxNum
+    Public WithEvents lbFiltDate As SytaVan.NTSLabel
+    Public WithEvents edFiltDataDa As SytaVan.NTSTextBoxData
+    Public WithEvents edFiltCauc As SytaVan.NTSTextBoxNum
+    Public WithEvents cbFiltTipo As SytaVan.NTSComboBox
+    Public WithEvents edFiltDataA As SytaVan.NTSTextBoxData
 #End Region
     Public ReadOnly Property Moduli() As Integer
         Get
@@ -56,18 +56,18 @@ Partial Public Class FRMCGPRIN
     End Property
 
 #Region " Controlli Manuali "
-    Public WithEvents tlbZoomSottocontiCliFor As SOLNONEXBarMenuItem
-    Public WithEvents tlbZoomCodiciIvaCliFor As SOLNONEXBarMenuItem
-    Public WithEvents xx_rsmvidim As SOLNONEXGridColumn  'sommare l'importo della vendita effettuata immediata
-    Public WithEvents xx_rsmdtvidim As SOLNONEXGridColumn 'data documento
+    Public WithEvents tlbZoomSottocontiCliFor As NTSBarMenuItem
+    Public WithEvents tlbZoomCodiciIvaCliFor As NTSBarMenuItem
+    Public WithEvents xx_rsmvidim As NTSGridColumn  'sommare l'importo della vendita effettuata immediata
+    Public WithEvents xx_rsmdtvidim As NTSGridColumn 'data documento
 
-    Public WithEvents tlbChiudiSaldo As SytaVan.SOLNONEXBarMenuItem
-    Public WithEvents cmdDich As SOLNONEXButton
-    Public WithEvents mi_nospes As SOLNONEXGridColumn
-    Public WithEvents lbNota As SytaVan.SOLNONEXLabel
+    Public WithEvents tlbChiudiSaldo As SytaVan.NTSBarMenuItem
+    Public WithEvents cmdDich As NTSButton
+    Public WithEvents mi_nospes As NTSGridColumn
+    Public WithEvents lbNota As SytaVan.NTSLabel
 #End Region
 
-    Public Overrides Sub GestisciEventiEntity(ByVal sender As System.Object, ByRef e As SOLNONEXEventArgs)  'Inizio GESTEVENTI
+    Public Overrides Sub GestisciEventiEntity(ByVal sender As System.Object, ByRef e As NTSEventArgs)  'Inizio GESTEVENTI
         Dim CampiEventi() As String, cont As Integer, i As Integer, oExc As Exception, StrErr As String, nRigaFocW As Integer, strTmp As String
         '### ATTENZIONE nei buoni scarico gli eventi ALFPROT_1 e 2 sono ALFDOC_1 e 2
         '***Chiamata alla BASE

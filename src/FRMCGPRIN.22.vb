@@ -41,11 +41,11 @@ Partial Public Class FRMCGPRIN
             ' Unchanged, before the lines are summed and the dataset is passed to the editor.
             dsPrin.AcceptChanges()
             TotDarave(False)
-            contrfocused = SOLNONEXFindControlFocused(Me)
+            contrfocused = NTSFindControlFocused(Me)
             ' The button has focus while it is being clicked, so the control focused before it
             ' decides between header and grid.
             If contrfocused.Name = "cmdScadenze" Then
-                contrfocused = SOLNONEXLastControlFocussed
+                contrfocused = NTSLastControlFocussed
             End If
             If contrfocused.Name = edConto.Name Or contrfocused.Name = edTotdoc.Name Or _
                 contrfocused.Name = edTotdocv.Name Then
@@ -142,13 +142,13 @@ ScadenzaConto:
                 ' The grid path needs a row with a nonzero account that is marked for schedules
                 ' (pn_scadenz "S").
                 If CLN__STD.NTSCInt(grvContr.GetRowCellValue(grvContr.FocusedRowHandle, pn_conto)) <> 0 Then
-                    If grvContr.SOLNONEXGetCurrentDataRow("pn_scadenz").ToString = "S" Then
+                    If grvContr.NTSGetCurrentDataRow("pn_scadenz").ToString = "S" Then
                         ' Rows with pn_riga = -10 use the header fields and the header path
                         ' instead of the row's own values.
-                        If CLN__STD.NTSCInt(grvContr.SOLNONEXGetCurrentDataRow("pn_riga")) = -10 Then
+                        If CLN__STD.NTSCInt(grvContr.NTSGetCurrentDataRow("pn_riga")) = -10 Then
                             GoTo ScadenzaConto
                         End If
-                        With grvContr.SOLNONEXGetCurrentDataRow()
+                        With grvContr.NTSGetCurrentDataRow()
                             oClePrin.AggiungiScad(CLN__STD.NTSCInt(.Item("pn_conto")), _
                                                     CLN__STD.NTSCInt(.Item("pn_annpar")), _
                                                     .Item("pn_alfpar").ToString, _

@@ -8,7 +8,7 @@ Partial Class FRMCGPRIN
         '
         Me.lbConto.Location = New System.Drawing.Point(224, 25)
         Me.lbConto.Name = "lbConto"
-        Me.lbConto.SOLNONEXDbField = ""
+        Me.lbConto.NTSDbField = ""
         Me.lbConto.Size = New System.Drawing.Size(221, 41)
         Me.lbConto.TabIndex = 79
         Me.lbConto.Tooltip = ""
@@ -21,7 +21,7 @@ Partial Class FRMCGPRIN
         Me.lbCondBanc.BackColor = System.Drawing.Color.Transparent
         Me.lbCondBanc.Location = New System.Drawing.Point(456, 49)
         Me.lbCondBanc.Name = "lbCondBanc"
-        Me.lbCondBanc.SOLNONEXDbField = ""
+        Me.lbCondBanc.NTSDbField = ""
         Me.lbCondBanc.Size = New System.Drawing.Size(55, 13)
         Me.lbCondBanc.TabIndex = 94
         Me.lbCondBanc.Text = "Ns. Banca"
@@ -35,7 +35,7 @@ Partial Class FRMCGPRIN
         Me.lbCodbanc.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
         Me.lbCodbanc.Location = New System.Drawing.Point(597, 46)
         Me.lbCodbanc.Name = "lbCodbanc"
-        Me.lbCodbanc.SOLNONEXDbField = ""
+        Me.lbCodbanc.NTSDbField = ""
         Me.lbCodbanc.Size = New System.Drawing.Size(169, 21)
         Me.lbCodbanc.TabIndex = 93
         Me.lbCodbanc.Tooltip = ""
@@ -48,7 +48,7 @@ Partial Class FRMCGPRIN
         Me.lbCodpaga.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
         Me.lbCodpaga.Location = New System.Drawing.Point(597, 26)
         Me.lbCodpaga.Name = "lbCodpaga"
-        Me.lbCodpaga.SOLNONEXDbField = ""
+        Me.lbCodpaga.NTSDbField = ""
         Me.lbCodpaga.Size = New System.Drawing.Size(169, 21)
         Me.lbCodpaga.TabIndex = 92
         Me.lbCodpaga.Tooltip = ""
@@ -61,10 +61,10 @@ Partial Class FRMCGPRIN
         Me.edCodbanc.EditValue = "0"
         Me.edCodbanc.Location = New System.Drawing.Point(539, 47)
         Me.edCodbanc.Name = "edCodbanc"
-        Me.edCodbanc.SOLNONEXDbField = ""
-        Me.edCodbanc.SOLNONEXFormat = "0"
-        Me.edCodbanc.SOLNONEXForzaVisZoom = False
-        Me.edCodbanc.SOLNONEXOldValue = ""
+        Me.edCodbanc.NTSDbField = ""
+        Me.edCodbanc.NTSFormat = "0"
+        Me.edCodbanc.NTSForzaVisZoom = False
+        Me.edCodbanc.NTSOldValue = ""
         Me.edCodbanc.Properties.Appearance.BackColor = System.Drawing.Color.White
         Me.edCodbanc.Properties.Appearance.Options.UseBackColor = True
         Me.edCodbanc.Properties.Appearance.Options.UseTextOptions = True
@@ -86,10 +86,10 @@ Partial Class FRMCGPRIN
         Me.edCodpaga.EditValue = "0"
         Me.edCodpaga.Location = New System.Drawing.Point(539, 26)
         Me.edCodpaga.Name = "edCodpaga"
-        Me.edCodpaga.SOLNONEXDbField = ""
-        Me.edCodpaga.SOLNONEXFormat = "0"
-        Me.edCodpaga.SOLNONEXForzaVisZoom = False
-        Me.edCodpaga.SOLNONEXOldValue = ""
+        Me.edCodpaga.NTSDbField = ""
+        Me.edCodpaga.NTSFormat = "0"
+        Me.edCodpaga.NTSForzaVisZoom = False
+        Me.edCodpaga.NTSOldValue = ""
         Me.edCodpaga.Properties.Appearance.BackColor = System.Drawing.Color.White
         Me.edCodpaga.Properties.Appearance.Options.UseBackColor = True
         Me.edCodpaga.Properties.Appearance.Options.UseTextOptions = True
@@ -111,7 +111,7 @@ Partial Class FRMCGPRIN
         Me.lbCondPaga.BackColor = System.Drawing.Color.Transparent
         Me.lbCondPaga.Location = New System.Drawing.Point(456, 30)
         Me.lbCondPaga.Name = "lbCondPaga"
-        Me.lbCondPaga.SOLNONEXDbField = ""
+        Me.lbCondPaga.NTSDbField = ""
         Me.lbCondPaga.Size = New System.Drawing.Size(55, 13)
         Me.lbCondPaga.TabIndex = 89
         Me.lbCondPaga.Text = "Cod. pag."
@@ -125,7 +125,7 @@ Partial Class FRMCGPRIN
         Me.lbCodCcos.BackColor = System.Drawing.Color.Transparent
         Me.lbCodCcos.Location = New System.Drawing.Point(329, 72)
         Me.lbCodCcos.Name = "lbCodCcos"
-        Me.lbCodCcos.SOLNONEXDbField = ""
+        Me.lbCodCcos.NTSDbField = ""
         Me.lbCodCcos.Size = New System.Drawing.Size(82, 13)
         Me.lbCodCcos.TabIndex = 88
         Me.lbCodCcos.Text = "Anno elenco CF"
@@ -142,7 +142,7 @@ Partial Class FRMCGPRIN
         Me.lbDesatti.ForeColor = System.Drawing.Color.Blue
         Me.lbDesatti.Location = New System.Drawing.Point(316, 6)
         Me.lbDesatti.Name = "lbDesatti"
-        Me.lbDesatti.SOLNONEXDbField = ""
+        Me.lbDesatti.NTSDbField = ""
         Me.lbDesatti.Size = New System.Drawing.Size(134, 17)
         Me.lbDesatti.TabIndex = 86
         Me.lbDesatti.Tooltip = ""
@@ -155,10 +155,10 @@ Partial Class FRMCGPRIN
         Me.edAnnpar.EditValue = "0"
         Me.edAnnpar.Location = New System.Drawing.Point(694, 69)
         Me.edAnnpar.Name = "edAnnpar"
-        Me.edAnnpar.SOLNONEXDbField = ""
-        Me.edAnnpar.SOLNONEXFormat = "0"
-        Me.edAnnpar.SOLNONEXForzaVisZoom = False
-        Me.edAnnpar.SOLNONEXOldValue = ""
+        Me.edAnnpar.NTSDbField = ""
+        Me.edAnnpar.NTSFormat = "0"
+        Me.edAnnpar.NTSForzaVisZoom = False
+        Me.edAnnpar.NTSOldValue = ""
         Me.edAnnpar.Properties.Appearance.BackColor = System.Drawing.Color.White
         Me.edAnnpar.Properties.Appearance.Options.UseBackColor = True
         Me.edAnnpar.Properties.Appearance.Options.UseTextOptions = True
@@ -179,10 +179,10 @@ Partial Class FRMCGPRIN
         Me.edTotdocv.EditValue = "0"
         Me.edTotdocv.Location = New System.Drawing.Point(224, 70)
         Me.edTotdocv.Name = "edTotdocv"
-        Me.edTotdocv.SOLNONEXDbField = ""
-        Me.edTotdocv.SOLNONEXFormat = "0"
-        Me.edTotdocv.SOLNONEXForzaVisZoom = False
-        Me.edTotdocv.SOLNONEXOldValue = ""
+        Me.edTotdocv.NTSDbField = ""
+        Me.edTotdocv.NTSFormat = "0"
+        Me.edTotdocv.NTSForzaVisZoom = False
+        Me.edTotdocv.NTSOldValue = ""
         Me.edTotdocv.Properties.Appearance.BackColor = System.Drawing.Color.White
         Me.edTotdocv.Properties.Appearance.Options.UseBackColor = True
         Me.edTotdocv.Properties.Appearance.Options.UseTextOptions = True
@@ -203,10 +203,10 @@ Partial Class FRMCGPRIN
         Me.edNumpar.EditValue = "0"
         Me.edNumpar.Location = New System.Drawing.Point(627, 69)
         Me.edNumpar.Name = "edNumpar"
-        Me.edNumpar.SOLNONEXDbField = ""
-        Me.edNumpar.SOLNONEXFormat = "0"
-        Me.edNumpar.SOLNONEXForzaVisZoom = False
-        Me.edNumpar.SOLNONEXOldValue = ""
+        Me.edNumpar.NTSDbField = ""
+        Me.edNumpar.NTSFormat = "0"
+        Me.edNumpar.NTSForzaVisZoom = False
+        Me.edNumpar.NTSOldValue = ""
         Me.edNumpar.Properties.Appearance.BackColor = System.Drawing.Color.White
         Me.edNumpar.Properties.Appearance.Options.UseBackColor = True
         Me.edNumpar.Properties.Appearance.Options.UseTextOptions = True
@@ -228,7 +228,7 @@ Partial Class FRMCGPRIN
         Me.lbTotdoc.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbTotdoc.Location = New System.Drawing.Point(3, 73)
         Me.lbTotdoc.Name = "lbTotdoc"
-        Me.lbTotdoc.SOLNONEXDbField = ""
+        Me.lbTotdoc.NTSDbField = ""
         Me.lbTotdoc.Size = New System.Drawing.Size(110, 13)
         Me.lbTotdoc.TabIndex = 81
         Me.lbTotdoc.Text = "Totale documento"
@@ -242,9 +242,9 @@ Partial Class FRMCGPRIN
         Me.edAlfpar.EditValue = ""
         Me.edAlfpar.Location = New System.Drawing.Point(582, 69)
         Me.edAlfpar.Name = "edAlfpar"
-        Me.edAlfpar.SOLNONEXDbField = ""
-        Me.edAlfpar.SOLNONEXForzaVisZoom = False
-        Me.edAlfpar.SOLNONEXOldValue = ""
+        Me.edAlfpar.NTSDbField = ""
+        Me.edAlfpar.NTSForzaVisZoom = False
+        Me.edAlfpar.NTSOldValue = ""
         Me.edAlfpar.Properties.Appearance.BackColor = System.Drawing.Color.White
         Me.edAlfpar.Properties.Appearance.Options.UseBackColor = True
         Me.edAlfpar.Properties.AppearanceDisabled.ForeColor = System.Drawing.Color.Black
@@ -263,7 +263,7 @@ Partial Class FRMCGPRIN
         Me.lbRegiva1label.BackColor = System.Drawing.Color.Transparent
         Me.lbRegiva1label.Location = New System.Drawing.Point(2, 7)
         Me.lbRegiva1label.Name = "lbRegiva1label"
-        Me.lbRegiva1label.SOLNONEXDbField = ""
+        Me.lbRegiva1label.NTSDbField = ""
         Me.lbRegiva1label.Size = New System.Drawing.Size(42, 13)
         Me.lbRegiva1label.TabIndex = 62
         Me.lbRegiva1label.Text = "N° reg."
@@ -276,10 +276,10 @@ Partial Class FRMCGPRIN
         Me.edTotdoc.EditValue = "0"
         Me.edTotdoc.Location = New System.Drawing.Point(118, 70)
         Me.edTotdoc.Name = "edTotdoc"
-        Me.edTotdoc.SOLNONEXDbField = ""
-        Me.edTotdoc.SOLNONEXFormat = "0"
-        Me.edTotdoc.SOLNONEXForzaVisZoom = False
-        Me.edTotdoc.SOLNONEXOldValue = "0"
+        Me.edTotdoc.NTSDbField = ""
+        Me.edTotdoc.NTSFormat = "0"
+        Me.edTotdoc.NTSForzaVisZoom = False
+        Me.edTotdoc.NTSOldValue = "0"
         Me.edTotdoc.Properties.Appearance.BackColor = System.Drawing.Color.White
         Me.edTotdoc.Properties.Appearance.Options.UseBackColor = True
         Me.edTotdoc.Properties.Appearance.Options.UseTextOptions = True
@@ -300,10 +300,10 @@ Partial Class FRMCGPRIN
         Me.edNumpro2.EditValue = "0"
         Me.edNumpro2.Location = New System.Drawing.Point(694, 3)
         Me.edNumpro2.Name = "edNumpro2"
-        Me.edNumpro2.SOLNONEXDbField = ""
-        Me.edNumpro2.SOLNONEXFormat = "0"
-        Me.edNumpro2.SOLNONEXForzaVisZoom = False
-        Me.edNumpro2.SOLNONEXOldValue = ""
+        Me.edNumpro2.NTSDbField = ""
+        Me.edNumpro2.NTSFormat = "0"
+        Me.edNumpro2.NTSForzaVisZoom = False
+        Me.edNumpro2.NTSOldValue = ""
         Me.edNumpro2.Properties.Appearance.BackColor = System.Drawing.Color.White
         Me.edNumpro2.Properties.Appearance.Options.UseBackColor = True
         Me.edNumpro2.Properties.Appearance.Options.UseTextOptions = True
@@ -324,7 +324,7 @@ Partial Class FRMCGPRIN
         Me.lbProt2.BackColor = System.Drawing.Color.Transparent
         Me.lbProt2.Location = New System.Drawing.Point(618, 6)
         Me.lbProt2.Name = "lbProt2"
-        Me.lbProt2.SOLNONEXDbField = ""
+        Me.lbProt2.NTSDbField = ""
         Me.lbProt2.Size = New System.Drawing.Size(31, 13)
         Me.lbProt2.TabIndex = 74
         Me.lbProt2.Text = "Prot."
@@ -337,7 +337,7 @@ Partial Class FRMCGPRIN
         Me.lbRegiva1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
         Me.lbRegiva1.Location = New System.Drawing.Point(51, 3)
         Me.lbRegiva1.Name = "lbRegiva1"
-        Me.lbRegiva1.SOLNONEXDbField = ""
+        Me.lbRegiva1.NTSDbField = ""
         Me.lbRegiva1.Size = New System.Drawing.Size(77, 20)
         Me.lbRegiva1.TabIndex = 66
         Me.lbRegiva1.Tooltip = ""
@@ -350,7 +350,7 @@ Partial Class FRMCGPRIN
         Me.lbRegiva2label.BackColor = System.Drawing.Color.Transparent
         Me.lbRegiva2label.Location = New System.Drawing.Point(456, 6)
         Me.lbRegiva2label.Name = "lbRegiva2label"
-        Me.lbRegiva2label.SOLNONEXDbField = ""
+        Me.lbRegiva2label.NTSDbField = ""
         Me.lbRegiva2label.Size = New System.Drawing.Size(42, 13)
         Me.lbRegiva2label.TabIndex = 71
         Me.lbRegiva2label.Text = "N° reg."
@@ -364,10 +364,10 @@ Partial Class FRMCGPRIN
         Me.edRegiva2.EditValue = "1"
         Me.edRegiva2.Location = New System.Drawing.Point(589, 3)
         Me.edRegiva2.Name = "edRegiva2"
-        Me.edRegiva2.SOLNONEXDbField = ""
-        Me.edRegiva2.SOLNONEXFormat = "0"
-        Me.edRegiva2.SOLNONEXForzaVisZoom = False
-        Me.edRegiva2.SOLNONEXOldValue = "1"
+        Me.edRegiva2.NTSDbField = ""
+        Me.edRegiva2.NTSFormat = "0"
+        Me.edRegiva2.NTSForzaVisZoom = False
+        Me.edRegiva2.NTSOldValue = "1"
         Me.edRegiva2.Properties.Appearance.BackColor = System.Drawing.Color.White
         Me.edRegiva2.Properties.Appearance.Options.UseBackColor = True
         Me.edRegiva2.Properties.Appearance.Options.UseTextOptions = True
@@ -387,10 +387,10 @@ Partial Class FRMCGPRIN
         Me.edRegiva1.EditValue = "1"
         Me.edRegiva1.Location = New System.Drawing.Point(134, 3)
         Me.edRegiva1.Name = "edRegiva1"
-        Me.edRegiva1.SOLNONEXDbField = ""
-        Me.edRegiva1.SOLNONEXFormat = "0"
-        Me.edRegiva1.SOLNONEXForzaVisZoom = False
-        Me.edRegiva1.SOLNONEXOldValue = "1"
+        Me.edRegiva1.NTSDbField = ""
+        Me.edRegiva1.NTSFormat = "0"
+        Me.edRegiva1.NTSForzaVisZoom = False
+        Me.edRegiva1.NTSOldValue = "1"
         Me.edRegiva1.Properties.Appearance.BackColor = System.Drawing.Color.White
         Me.edRegiva1.Properties.Appearance.Options.UseBackColor = True
         Me.edRegiva1.Properties.Appearance.Options.UseTextOptions = True
@@ -411,7 +411,7 @@ Partial Class FRMCGPRIN
         Me.lbRegiva2.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
         Me.lbRegiva2.Location = New System.Drawing.Point(509, 3)
         Me.lbRegiva2.Name = "lbRegiva2"
-        Me.lbRegiva2.SOLNONEXDbField = ""
+        Me.lbRegiva2.NTSDbField = ""
         Me.lbRegiva2.Size = New System.Drawing.Size(80, 20)
         Me.lbRegiva2.TabIndex = 72
         Me.lbRegiva2.Tooltip = ""
@@ -423,10 +423,10 @@ Partial Class FRMCGPRIN
         Me.edConto.EditValue = "0"
         Me.edConto.Location = New System.Drawing.Point(120, 26)
         Me.edConto.Name = "edConto"
-        Me.edConto.SOLNONEXDbField = ""
-        Me.edConto.SOLNONEXFormat = "0"
-        Me.edConto.SOLNONEXForzaVisZoom = False
-        Me.edConto.SOLNONEXOldValue = ""
+        Me.edConto.NTSDbField = ""
+        Me.edConto.NTSFormat = "0"
+        Me.edConto.NTSForzaVisZoom = False
+        Me.edConto.NTSOldValue = ""
         Me.edConto.Properties.Appearance.BackColor = System.Drawing.Color.White
         Me.edConto.Properties.Appearance.Options.UseBackColor = True
         Me.edConto.Properties.Appearance.Options.UseTextOptions = True
@@ -447,9 +447,9 @@ Partial Class FRMCGPRIN
         Me.edAlfpro2.EditValue = ""
         Me.edAlfpro2.Location = New System.Drawing.Point(649, 3)
         Me.edAlfpro2.Name = "edAlfpro2"
-        Me.edAlfpro2.SOLNONEXDbField = ""
-        Me.edAlfpro2.SOLNONEXForzaVisZoom = False
-        Me.edAlfpro2.SOLNONEXOldValue = ""
+        Me.edAlfpro2.NTSDbField = ""
+        Me.edAlfpro2.NTSForzaVisZoom = False
+        Me.edAlfpro2.NTSOldValue = ""
         Me.edAlfpro2.Properties.Appearance.BackColor = System.Drawing.Color.White
         Me.edAlfpro2.Properties.Appearance.Options.UseBackColor = True
         Me.edAlfpro2.Properties.AppearanceDisabled.ForeColor = System.Drawing.Color.Black
@@ -467,7 +467,7 @@ Partial Class FRMCGPRIN
         Me.lbProt1.BackColor = System.Drawing.Color.Transparent
         Me.lbProt1.Location = New System.Drawing.Point(165, 6)
         Me.lbProt1.Name = "lbProt1"
-        Me.lbProt1.SOLNONEXDbField = ""
+        Me.lbProt1.NTSDbField = ""
         Me.lbProt1.Size = New System.Drawing.Size(31, 13)
         Me.lbProt1.TabIndex = 68
         Me.lbProt1.Text = "Prot."
@@ -481,7 +481,7 @@ Partial Class FRMCGPRIN
         Me.lbClifornlabel.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbClifornlabel.Location = New System.Drawing.Point(2, 30)
         Me.lbClifornlabel.Name = "lbClifornlabel"
-        Me.lbClifornlabel.SOLNONEXDbField = ""
+        Me.lbClifornlabel.NTSDbField = ""
         Me.lbClifornlabel.Size = New System.Drawing.Size(112, 13)
         Me.lbClifornlabel.TabIndex = 77
         Me.lbClifornlabel.Text = "Cod. conto C/F  (D)"
@@ -494,9 +494,9 @@ Partial Class FRMCGPRIN
         Me.edAlfpro1.EditValue = ""
         Me.edAlfpro1.Location = New System.Drawing.Point(196, 3)
         Me.edAlfpro1.Name = "edAlfpro1"
-        Me.edAlfpro1.SOLNONEXDbField = ""
-        Me.edAlfpro1.SOLNONEXForzaVisZoom = False
-        Me.edAlfpro1.SOLNONEXOldValue = ""
+        Me.edAlfpro1.NTSDbField = ""
+        Me.edAlfpro1.NTSForzaVisZoom = False
+        Me.edAlfpro1.NTSOldValue = ""
         Me.edAlfpro1.Properties.Appearance.BackColor = System.Drawing.Color.White
         Me.edAlfpro1.Properties.Appearance.Options.UseBackColor = True
         Me.edAlfpro1.Properties.AppearanceDisabled.ForeColor = System.Drawing.Color.Black
@@ -514,10 +514,10 @@ Partial Class FRMCGPRIN
         Me.edNumpro1.EditValue = "0"
         Me.edNumpro1.Location = New System.Drawing.Point(242, 3)
         Me.edNumpro1.Name = "edNumpro1"
-        Me.edNumpro1.SOLNONEXDbField = ""
-        Me.edNumpro1.SOLNONEXFormat = "0"
-        Me.edNumpro1.SOLNONEXForzaVisZoom = False
-        Me.edNumpro1.SOLNONEXOldValue = ""
+        Me.edNumpro1.NTSDbField = ""
+        Me.edNumpro1.NTSFormat = "0"
+        Me.edNumpro1.NTSForzaVisZoom = False
+        Me.edNumpro1.NTSOldValue = ""
         Me.edNumpro1.Properties.Appearance.BackColor = System.Drawing.Color.White
         Me.edNumpro1.Properties.Appearance.Options.UseBackColor = True
         Me.edNumpro1.Properties.Appearance.Options.UseTextOptions = True
@@ -531,33 +531,33 @@ Partial Class FRMCGPRIN
         Me.edNumpro1.Size = New System.Drawing.Size(72, 20)
         Me.edNumpro1.TabIndex = 70
         '
-        'SolnonexLabel6
+        'NtsLabel6
         '
-        Me.SolnonexLabel6.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.SolnonexLabel6.AutoSize = True
-        Me.SolnonexLabel6.BackColor = System.Drawing.Color.Transparent
-        Me.SolnonexLabel6.Location = New System.Drawing.Point(462, 73)
-        Me.SolnonexLabel6.Name = "SolnonexLabel6"
-        Me.SolnonexLabel6.SOLNONEXDbField = ""
-        Me.SolnonexLabel6.Size = New System.Drawing.Size(124, 13)
-        Me.SolnonexLabel6.TabIndex = 84
-        Me.SolnonexLabel6.Text = "Partita: Serie/Num/Anno"
-        Me.SolnonexLabel6.Tooltip = ""
-        Me.SolnonexLabel6.UseMnemonic = False
+        Me.NtsLabel6.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.NtsLabel6.AutoSize = True
+        Me.NtsLabel6.BackColor = System.Drawing.Color.Transparent
+        Me.NtsLabel6.Location = New System.Drawing.Point(462, 73)
+        Me.NtsLabel6.Name = "NtsLabel6"
+        Me.NtsLabel6.NTSDbField = ""
+        Me.NtsLabel6.Size = New System.Drawing.Size(124, 13)
+        Me.NtsLabel6.TabIndex = 84
+        Me.NtsLabel6.Text = "Partita: Serie/Num/Anno"
+        Me.NtsLabel6.Tooltip = ""
+        Me.NtsLabel6.UseMnemonic = False
         '
-        'SolnonexLabel5
+        'NtsLabel5
         '
-        Me.SolnonexLabel5.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.SolnonexLabel5.AutoSize = True
-        Me.SolnonexLabel5.BackColor = System.Drawing.Color.Transparent
-        Me.SolnonexLabel5.Location = New System.Drawing.Point(678, 111)
-        Me.SolnonexLabel5.Name = "SolnonexLabel5"
-        Me.SolnonexLabel5.SOLNONEXDbField = ""
-        Me.SolnonexLabel5.Size = New System.Drawing.Size(91, 13)
-        Me.SolnonexLabel5.TabIndex = 77
-        Me.SolnonexLabel5.Text = "Data competenza"
-        Me.SolnonexLabel5.Tooltip = ""
-        Me.SolnonexLabel5.UseMnemonic = False
+        Me.NtsLabel5.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.NtsLabel5.AutoSize = True
+        Me.NtsLabel5.BackColor = System.Drawing.Color.Transparent
+        Me.NtsLabel5.Location = New System.Drawing.Point(678, 111)
+        Me.NtsLabel5.Name = "NtsLabel5"
+        Me.NtsLabel5.NTSDbField = ""
+        Me.NtsLabel5.Size = New System.Drawing.Size(91, 13)
+        Me.NtsLabel5.TabIndex = 77
+        Me.NtsLabel5.Text = "Data competenza"
+        Me.NtsLabel5.Tooltip = ""
+        Me.NtsLabel5.UseMnemonic = False
         '
         'edDtcomPlaf
         '
@@ -566,9 +566,9 @@ Partial Class FRMCGPRIN
         Me.edDtcomPlaf.EditValue = "09/07/2006"
         Me.edDtcomPlaf.Location = New System.Drawing.Point(676, 151)
         Me.edDtcomPlaf.Name = "edDtcomPlaf"
-        Me.edDtcomPlaf.SOLNONEXDbField = ""
-        Me.edDtcomPlaf.SOLNONEXForzaVisZoom = False
-        Me.edDtcomPlaf.SOLNONEXOldValue = "09/07/2006"
+        Me.edDtcomPlaf.NTSDbField = ""
+        Me.edDtcomPlaf.NTSForzaVisZoom = False
+        Me.edDtcomPlaf.NTSOldValue = "09/07/2006"
         Me.edDtcomPlaf.Properties.Appearance.BackColor = System.Drawing.Color.White
         Me.edDtcomPlaf.Properties.Appearance.Options.UseBackColor = True
         Me.edDtcomPlaf.Properties.AppearanceDisabled.ForeColor = System.Drawing.Color.Black
@@ -588,9 +588,9 @@ Partial Class FRMCGPRIN
         Me.edDtcomIva.EditValue = "09/07/2006"
         Me.edDtcomIva.Location = New System.Drawing.Point(676, 127)
         Me.edDtcomIva.Name = "edDtcomIva"
-        Me.edDtcomIva.SOLNONEXDbField = ""
-        Me.edDtcomIva.SOLNONEXForzaVisZoom = False
-        Me.edDtcomIva.SOLNONEXOldValue = "09/07/2006"
+        Me.edDtcomIva.NTSDbField = ""
+        Me.edDtcomIva.NTSForzaVisZoom = False
+        Me.edDtcomIva.NTSOldValue = "09/07/2006"
         Me.edDtcomIva.Properties.Appearance.BackColor = System.Drawing.Color.White
         Me.edDtcomIva.Properties.Appearance.Options.UseBackColor = True
         Me.edDtcomIva.Properties.AppearanceDisabled.ForeColor = System.Drawing.Color.Black

@@ -13,40 +13,40 @@ Partial Class FRMCGSPRO
     'Può essere modificata in Progettazione Windows form.
     'Non modificarla nell'editor del codice.
     Private components As System.ComponentModel.IContainer
-    Public WithEvents edNumprot As SOLNONEXTextBoxNum
-    Public WithEvents edSerie As SOLNONEXTextBoxStr
-    Public WithEvents cbTiporeg As SOLNONEXComboBox
-    Public WithEvents edNumereg As SOLNONEXTextBoxNum
-    Public WithEvents cmdAnnulla As SOLNONEXButton
-    Public WithEvents cmdOk As SOLNONEXButton
-    Public WithEvents Label3 As SOLNONEXLabel
-    Public WithEvents Label2 As SOLNONEXLabel
-    Public WithEvents Label1 As SOLNONEXLabel
-    Public WithEvents Label0 As SOLNONEXLabel
-    Public WithEvents SolnonexPanel1 As SOLNONEXPanel
-    Public WithEvents edAnnoIva As SOLNONEXTextBoxNum
-    Public WithEvents lbAnnoIva As SOLNONEXLabel
+    Public WithEvents edNumprot As NTSTextBoxNum
+    Public WithEvents edSerie As NTSTextBoxStr
+    Public WithEvents cbTiporeg As NTSComboBox
+    Public WithEvents edNumereg As NTSTextBoxNum
+    Public WithEvents cmdAnnulla As NTSButton
+    Public WithEvents cmdOk As NTSButton
+    Public WithEvents Label3 As NTSLabel
+    Public WithEvents Label2 As NTSLabel
+    Public WithEvents Label1 As NTSLabel
+    Public WithEvents Label0 As NTSLabel
+    Public WithEvents NtsPanel1 As NTSPanel
+    Public WithEvents edAnnoIva As NTSTextBoxNum
+    Public WithEvents lbAnnoIva As NTSLabel
 
     Public Overridable Sub InitializeComponent()
-        Me.edNumprot = New SytaVan.SOLNONEXTextBoxNum
-        Me.edSerie = New SytaVan.SOLNONEXTextBoxStr
-        Me.cbTiporeg = New SytaVan.SOLNONEXComboBox
-        Me.edNumereg = New SytaVan.SOLNONEXTextBoxNum
-        Me.cmdAnnulla = New SytaVan.SOLNONEXButton
-        Me.cmdOk = New SytaVan.SOLNONEXButton
-        Me.Label3 = New SytaVan.SOLNONEXLabel
-        Me.Label2 = New SytaVan.SOLNONEXLabel
-        Me.Label1 = New SytaVan.SOLNONEXLabel
-        Me.Label0 = New SytaVan.SOLNONEXLabel
-        Me.SolnonexPanel1 = New SytaVan.SOLNONEXPanel
-        Me.edAnnoIva = New SytaVan.SOLNONEXTextBoxNum
-        Me.lbAnnoIva = New SytaVan.SOLNONEXLabel
+        Me.edNumprot = New SytaVan.NTSTextBoxNum
+        Me.edSerie = New SytaVan.NTSTextBoxStr
+        Me.cbTiporeg = New SytaVan.NTSComboBox
+        Me.edNumereg = New SytaVan.NTSTextBoxNum
+        Me.cmdAnnulla = New SytaVan.NTSButton
+        Me.cmdOk = New SytaVan.NTSButton
+        Me.Label3 = New SytaVan.NTSLabel
+        Me.Label2 = New SytaVan.NTSLabel
+        Me.Label1 = New SytaVan.NTSLabel
+        Me.Label0 = New SytaVan.NTSLabel
+        Me.NtsPanel1 = New SytaVan.NTSPanel
+        Me.edAnnoIva = New SytaVan.NTSTextBoxNum
+        Me.lbAnnoIva = New SytaVan.NTSLabel
         CType(Me.edNumprot.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.edSerie.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.cbTiporeg.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.edNumereg.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.SolnonexPanel1, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.SolnonexPanel1.SuspendLayout()
+        CType(Me.NtsPanel1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.NtsPanel1.SuspendLayout()
         CType(Me.edAnnoIva.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -70,10 +70,10 @@ Partial Class FRMCGSPRO
         Me.edNumprot.EditValue = "0"
         Me.edNumprot.Location = New System.Drawing.Point(100, 53)
         Me.edNumprot.Name = "edNumprot"
-        Me.edNumprot.SOLNONEXDbField = ""
-        Me.edNumprot.SOLNONEXFormat = "0"
-        Me.edNumprot.SOLNONEXForzaVisZoom = False
-        Me.edNumprot.SOLNONEXOldValue = ""
+        Me.edNumprot.NTSDbField = ""
+        Me.edNumprot.NTSFormat = "0"
+        Me.edNumprot.NTSForzaVisZoom = False
+        Me.edNumprot.NTSOldValue = ""
         Me.edNumprot.Properties.Appearance.BackColor = System.Drawing.Color.White
         Me.edNumprot.Properties.Appearance.Options.UseBackColor = True
         Me.edNumprot.Properties.Appearance.Options.UseTextOptions = True
@@ -92,9 +92,9 @@ Partial Class FRMCGSPRO
         Me.edSerie.EditValue = " "
         Me.edSerie.Location = New System.Drawing.Point(175, 27)
         Me.edSerie.Name = "edSerie"
-        Me.edSerie.SOLNONEXDbField = ""
-        Me.edSerie.SOLNONEXForzaVisZoom = False
-        Me.edSerie.SOLNONEXOldValue = " "
+        Me.edSerie.NTSDbField = ""
+        Me.edSerie.NTSForzaVisZoom = False
+        Me.edSerie.NTSOldValue = " "
         Me.edSerie.Properties.Appearance.BackColor = System.Drawing.Color.White
         Me.edSerie.Properties.Appearance.Options.UseBackColor = True
         Me.edSerie.Properties.AppearanceDisabled.ForeColor = System.Drawing.Color.Black
@@ -112,7 +112,7 @@ Partial Class FRMCGSPRO
         Me.cbTiporeg.DisplayMember = ""
         Me.cbTiporeg.Location = New System.Drawing.Point(100, 1)
         Me.cbTiporeg.Name = "cbTiporeg"
-        Me.cbTiporeg.SOLNONEXDbField = ""
+        Me.cbTiporeg.NTSDbField = ""
         Me.cbTiporeg.Properties.Appearance.BackColor = System.Drawing.Color.White
         Me.cbTiporeg.Properties.Appearance.Options.UseBackColor = True
         Me.cbTiporeg.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
@@ -129,10 +129,10 @@ Partial Class FRMCGSPRO
         Me.edNumereg.EditValue = "1"
         Me.edNumereg.Location = New System.Drawing.Point(100, 27)
         Me.edNumereg.Name = "edNumereg"
-        Me.edNumereg.SOLNONEXDbField = ""
-        Me.edNumereg.SOLNONEXFormat = "0"
-        Me.edNumereg.SOLNONEXForzaVisZoom = False
-        Me.edNumereg.SOLNONEXOldValue = "1"
+        Me.edNumereg.NTSDbField = ""
+        Me.edNumereg.NTSFormat = "0"
+        Me.edNumereg.NTSForzaVisZoom = False
+        Me.edNumereg.NTSOldValue = "1"
         Me.edNumereg.Properties.Appearance.BackColor = System.Drawing.Color.White
         Me.edNumereg.Properties.Appearance.Options.UseBackColor = True
         Me.edNumereg.Properties.Appearance.Options.UseTextOptions = True
@@ -168,7 +168,7 @@ Partial Class FRMCGSPRO
         Me.Label3.BackColor = System.Drawing.Color.Transparent
         Me.Label3.Location = New System.Drawing.Point(0, 56)
         Me.Label3.Name = "Label3"
-        Me.Label3.SOLNONEXDbField = ""
+        Me.Label3.NTSDbField = ""
         Me.Label3.Size = New System.Drawing.Size(94, 13)
         Me.Label3.TabIndex = 3
         Me.Label3.Text = "Numero protocollo"
@@ -181,7 +181,7 @@ Partial Class FRMCGSPRO
         Me.Label2.BackColor = System.Drawing.Color.Transparent
         Me.Label2.Location = New System.Drawing.Point(140, 30)
         Me.Label2.Name = "Label2"
-        Me.Label2.SOLNONEXDbField = ""
+        Me.Label2.NTSDbField = ""
         Me.Label2.Size = New System.Drawing.Size(31, 13)
         Me.Label2.TabIndex = 4
         Me.Label2.Text = "Serie"
@@ -194,7 +194,7 @@ Partial Class FRMCGSPRO
         Me.Label1.BackColor = System.Drawing.Color.Transparent
         Me.Label1.Location = New System.Drawing.Point(0, 30)
         Me.Label1.Name = "Label1"
-        Me.Label1.SOLNONEXDbField = ""
+        Me.Label1.NTSDbField = ""
         Me.Label1.Size = New System.Drawing.Size(84, 13)
         Me.Label1.TabIndex = 5
         Me.Label1.Text = "Numero registro"
@@ -207,36 +207,36 @@ Partial Class FRMCGSPRO
         Me.Label0.BackColor = System.Drawing.Color.Transparent
         Me.Label0.Location = New System.Drawing.Point(0, 1)
         Me.Label0.Name = "Label0"
-        Me.Label0.SOLNONEXDbField = ""
+        Me.Label0.NTSDbField = ""
         Me.Label0.Size = New System.Drawing.Size(67, 13)
         Me.Label0.TabIndex = 6
         Me.Label0.Text = "Tipo registro"
         Me.Label0.Tooltip = ""
         Me.Label0.UseMnemonic = False
         '
-        'SolnonexPanel1
+        'NtsPanel1
         '
-        Me.SolnonexPanel1.AllowDrop = True
-        Me.SolnonexPanel1.Appearance.BackColor = System.Drawing.Color.Transparent
-        Me.SolnonexPanel1.Appearance.Options.UseBackColor = True
-        Me.SolnonexPanel1.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
-        Me.SolnonexPanel1.Controls.Add(Me.edAnnoIva)
-        Me.SolnonexPanel1.Controls.Add(Me.lbAnnoIva)
-        Me.SolnonexPanel1.Controls.Add(Me.Label0)
-        Me.SolnonexPanel1.Controls.Add(Me.edNumereg)
-        Me.SolnonexPanel1.Controls.Add(Me.Label1)
-        Me.SolnonexPanel1.Controls.Add(Me.edSerie)
-        Me.SolnonexPanel1.Controls.Add(Me.Label2)
-        Me.SolnonexPanel1.Controls.Add(Me.cbTiporeg)
-        Me.SolnonexPanel1.Controls.Add(Me.Label3)
-        Me.SolnonexPanel1.Controls.Add(Me.edNumprot)
-        Me.SolnonexPanel1.Cursor = System.Windows.Forms.Cursors.Default
-        Me.SolnonexPanel1.Location = New System.Drawing.Point(2, 8)
-        Me.SolnonexPanel1.Name = "SolnonexPanel1"
-        Me.SolnonexPanel1.SOLNONEXActiveTrasparency = True
-        Me.SolnonexPanel1.Size = New System.Drawing.Size(230, 143)
-        Me.SolnonexPanel1.TabIndex = 9
-        Me.SolnonexPanel1.Text = "SolnonexPanel1"
+        Me.NtsPanel1.AllowDrop = True
+        Me.NtsPanel1.Appearance.BackColor = System.Drawing.Color.Transparent
+        Me.NtsPanel1.Appearance.Options.UseBackColor = True
+        Me.NtsPanel1.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+        Me.NtsPanel1.Controls.Add(Me.edAnnoIva)
+        Me.NtsPanel1.Controls.Add(Me.lbAnnoIva)
+        Me.NtsPanel1.Controls.Add(Me.Label0)
+        Me.NtsPanel1.Controls.Add(Me.edNumereg)
+        Me.NtsPanel1.Controls.Add(Me.Label1)
+        Me.NtsPanel1.Controls.Add(Me.edSerie)
+        Me.NtsPanel1.Controls.Add(Me.Label2)
+        Me.NtsPanel1.Controls.Add(Me.cbTiporeg)
+        Me.NtsPanel1.Controls.Add(Me.Label3)
+        Me.NtsPanel1.Controls.Add(Me.edNumprot)
+        Me.NtsPanel1.Cursor = System.Windows.Forms.Cursors.Default
+        Me.NtsPanel1.Location = New System.Drawing.Point(2, 8)
+        Me.NtsPanel1.Name = "NtsPanel1"
+        Me.NtsPanel1.NTSActiveTrasparency = True
+        Me.NtsPanel1.Size = New System.Drawing.Size(230, 143)
+        Me.NtsPanel1.TabIndex = 9
+        Me.NtsPanel1.Text = "NtsPanel1"
         '
         'edAnnoIva
         '
@@ -244,10 +244,10 @@ Partial Class FRMCGSPRO
         Me.edAnnoIva.EditValue = "2008"
         Me.edAnnoIva.Location = New System.Drawing.Point(100, 79)
         Me.edAnnoIva.Name = "edAnnoIva"
-        Me.edAnnoIva.SOLNONEXDbField = ""
-        Me.edAnnoIva.SOLNONEXFormat = "0"
-        Me.edAnnoIva.SOLNONEXForzaVisZoom = False
-        Me.edAnnoIva.SOLNONEXOldValue = "2008"
+        Me.edAnnoIva.NTSDbField = ""
+        Me.edAnnoIva.NTSFormat = "0"
+        Me.edAnnoIva.NTSForzaVisZoom = False
+        Me.edAnnoIva.NTSOldValue = "2008"
         Me.edAnnoIva.Properties.Appearance.BackColor = System.Drawing.Color.White
         Me.edAnnoIva.Properties.Appearance.Options.UseBackColor = True
         Me.edAnnoIva.Properties.Appearance.Options.UseTextOptions = True
@@ -265,7 +265,7 @@ Partial Class FRMCGSPRO
         Me.lbAnnoIva.BackColor = System.Drawing.Color.Transparent
         Me.lbAnnoIva.Location = New System.Drawing.Point(0, 82)
         Me.lbAnnoIva.Name = "lbAnnoIva"
-        Me.lbAnnoIva.SOLNONEXDbField = ""
+        Me.lbAnnoIva.NTSDbField = ""
         Me.lbAnnoIva.Size = New System.Drawing.Size(52, 13)
         Me.lbAnnoIva.TabIndex = 10
         Me.lbAnnoIva.Text = "Anno IVA"
@@ -276,7 +276,7 @@ Partial Class FRMCGSPRO
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.ClientSize = New System.Drawing.Size(346, 116)
-        Me.Controls.Add(Me.SolnonexPanel1)
+        Me.Controls.Add(Me.NtsPanel1)
         Me.Controls.Add(Me.cmdAnnulla)
         Me.Controls.Add(Me.cmdOk)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
@@ -288,9 +288,9 @@ Partial Class FRMCGSPRO
         CType(Me.edSerie.Properties, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.cbTiporeg.Properties, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.edNumereg.Properties, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.SolnonexPanel1, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.SolnonexPanel1.ResumeLayout(False)
-        Me.SolnonexPanel1.PerformLayout()
+        CType(Me.NtsPanel1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.NtsPanel1.ResumeLayout(False)
+        Me.NtsPanel1.PerformLayout()
         CType(Me.edAnnoIva.Properties, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 

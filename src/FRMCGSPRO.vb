@@ -69,14 +69,14 @@ Partial Public Class FRMCGSPRO
             cbTiporeg.DataSource = dt
             cbTiporeg.DisplayMember = "val"
             cbTiporeg.ValueMember = "cod"
-            edAnnoIva.SOLNONEXSetParam(oMenu, oApp.Tr(Me, 128659382166718750, "Anno IVA"), "0", 4, 1900, 2099)
+            edAnnoIva.NTSSetParam(oMenu, oApp.Tr(Me, 128659382166718750, "Anno IVA"), "0", 4, 1900, 2099)
             ' Register number is limited to 3 digits, from 0 to 999.
-            edNumereg.SOLNONEXSetParam(oMenu, oApp.Tr(Me, 128230023057311727, "Numero registro IVA"), "0", 3, 0, 999)
-            edSerie.SOLNONEXSetParam(oMenu, oApp.Tr(Me, 128230023057467900, "Serie protocollo"), CLN__STD.SerieMaxLen, False)
-            cbTiporeg.SOLNONEXSetParam(oApp.Tr(Me, 128230023057624073, "Tipo registro IVA"))
-            edNumprot.SOLNONEXSetParam(oMenu, oApp.Tr(Me, 128230023057780246, "Numero protocollo"), "0")
+            edNumereg.NTSSetParam(oMenu, oApp.Tr(Me, 128230023057311727, "Numero registro IVA"), "0", 3, 0, 999)
+            edSerie.NTSSetParam(oMenu, oApp.Tr(Me, 128230023057467900, "Serie protocollo"), CLN__STD.SerieMaxLen, False)
+            cbTiporeg.NTSSetParam(oApp.Tr(Me, 128230023057624073, "Tipo registro IVA"))
+            edNumprot.NTSSetParam(oMenu, oApp.Tr(Me, 128230023057780246, "Numero protocollo"), "0")
 
-            SOLNONEXScriptExec("InitControls", Me, Nothing)
+            NTSScriptExec("InitControls", Me, Nothing)
         Catch ex As Exception
             ErrCLN = CLN__STD.GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
         End Try

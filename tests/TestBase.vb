@@ -1,0 +1,113 @@
+Imports System.IO
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>The application object of a test: prompts are recorded and answered from a queue.</summary>
+Public Class TestApp
+   Inherits CLE__APP
+   Public ReadOnly Messages As New List(Of String)
+   Public ReadOnly Answers As New Queue(Of Object)
+
+   Public Sub New(ByVal strDb As String)
+      MyBase.New(strDb, "DEMO", "test")
+   End Sub
+
+   Private Function Answer(ByVal strMsg As String, ByVal oDefault As Object) As Object
+      Messages.Add(strMsg)
+      Return If(Answers.Count > 0, Answers.Dequeue(), oDefault)
+   End Function
+
+   Public Overrides Sub MsgBoxErr(ByVal strMsg As String)
+      Messages.Add(strMsg)
+   End Sub
+
+   Public Overrides Sub MsgBoxInfo(ByVal strMsg As String)
+      Messages.Add(strMsg)
+   End Sub
+
+   Public Overrides Function MsgBoxInfoYesNo_DefYes(ByVal strMsg As String) As DialogResult
+      Return CType(Answer(strMsg, DialogResult.Yes), DialogResult)
+   End Function
+
+   Public Overrides Function MsgBoxInfoYesNo_DefNo(ByVal strMsg As String) As DialogResult
+      Return CType(Answer(strMsg, DialogResult.No), DialogResult)
+   End Function
+
+   Public Overrides Function InputBoxNew(ByVal strPrompt As String, ByVal strDefault As String, Optional ByVal bPassword As Boolean = False) As String
+      Return CStr(Answer(strPrompt, strDefault))
+   End Function
+End Class
+
+''' <summary>A menu that, for this test only, grants the company the modules it is given.</summary>
+Public Class TestMenu
+   Inherits CLE__MENU
+   Public Moduli As Integer = 0
+   Public ModuliExt As Integer = 0
+   Public ModuliSup As Integer = 0
+
+   Public Sub New(ByVal oApp As CLE__APP)
+      MyBase.New(oApp)
+   End Sub
+
+   Public Overrides Function ModuliDittaDitt(ByVal strDitta As String) As Integer
+      Return Moduli
+   End Function
+
+   Public Overrides Function ModuliExtDittaDitt(ByVal strDitta As String) As Integer
+      Return ModuliExt
+   End Function
+
+   Public Overrides Function ModuliSupDittaDitt(ByVal strDitta As String) As Integer
+      Return ModuliSup
+   End Function
+End Class
+
+''' <summary>Base of the tests: a fresh database in a temporary folder, and the program's objects on it.</summary>
+Public MustInherit Class TestBase
+   Implements IDisposable
+
+   Protected ReadOnly strDir As String = Path.Combine(Path.GetTempPath(), "sytavan-" & Guid.NewGuid().ToString("N"))
+   Protected ReadOnly oApp As TestApp
+   Protected ReadOnly oMenu As TestMenu
+
+   Protected Sub New()
+      Directory.CreateDirectory(strDir)
+      oApp = New TestApp(Path.Combine(strDir, "test.db"))
+      oMenu = New TestMenu(oApp)
+   End Sub
+
+   ''' <summary>Opens a form of the program as its callers do: created by name, Init, then shown.</summary>
+   Protected Function Apri(Of T As FRM__CHIL)(Optional ByVal oParam As CLE__CLDP = Nothing) As T
+      Dim frm As T = CType(Activator.CreateInstance(GetType(T)), T)
+      Assert.True(CBool(CallByName(frm, "Init", CallType.Method, oMenu, oParam, "DEMO", Nothing)))
+      frm.Show()
+      Application.DoEvents()
+      Return frm
+   End Function
+
+   ''' <summary>Runs action on the next window of type T that opens (a modal dialog waits for it), then closes it.</summary>
+   Protected Sub AlProssimo(Of T As Form)(ByVal action As Action(Of T))
+      Dim tmr As New Timer With {.Interval = 30}
+      AddHandler tmr.Tick, Sub()
+                              Dim frm As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                              If frm Is Nothing Then Return
+                              tmr.Stop()
+                              tmr.Dispose()
+                              action(frm)
+                              If frm.Visible Then frm.Close()
+                           End Sub
+      tmr.Start()
+   End Sub
+
+   Public Sub Dispose() Implements IDisposable.Dispose
+      For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
+         frm.Close()
+      Next
+      oApp.Conn.Close()
+      Mono.Data.Sqlite.SqliteConnection.ClearAllPools()
+      Try
+         Directory.Delete(strDir, True)
+      Catch
+      End Try
+   End Sub
+End Class
