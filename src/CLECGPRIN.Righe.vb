@@ -12,7 +12,7 @@ Partial Public Class CLECGPRIN
          "xx_desriga:S pn_descauc:S pn_codvalu:I xx_desvalu:S pn_cambio:D pn_movincp:I pn_movcron:I pn_codstsa:I xx_descss:S xx_tipoop:I pn_causale:I " &
          "pn_alfdoc:S=_ pn_numdoc:I pn_datdoc:T pn_codccos:I pn_escomp:I pn_partite:S=N pn_scadenz:S=N pn_tipmovr:I pn_tipmovc:S=_ xx_propobb:S=N " &
          "xx_cksegno:S=0 xx_daraved:S=_ xx_impnonm:S=N xx_autdescau:I xx_accperi:S=N xx_helpriga:S xx_tcd:S=_ xx_mastrod:I xx_flci:S=_ xx_codcacad:I xx_codcacaa:I",
-      "MOVIVA|mi_riga:I mi_conto:I mi_darave:S=A mi_codiva:I mi_aliqiva:D mi_imponib:D mi_imponibval:D mi_importo:D mi_impval:D mi_tipacq:S=_ mi_indetr:D " &
+      "MOVIVA|mi_riga:I MI_CONTO:I MI_DARAVE:S=A MI_CODIVA:I MI_ALIQIVA:D MI_IMPONIB:D MI_IMPONIBVAL:D MI_IMPORTO:D MI_IMPVAL:D MI_TIPACQ:S=_ MI_INDETR:D " &
          "mi_codagr:I mi_flcee:S=_ mi_flrsm1:S=_ mi_flrsm2:S=_ mi_mista:S=_ mi_codforf:I mi_topagr:I mi_dtcomiva:T mi_dtcomplaf:T mi_nospes:S=N xx_desciva:S " &
          "xx_descr1:S xx_revcharge:S=_ xx_rsmvidim:S=N xx_rsmdtvidim:T",
       "CAUCSET|cs_riga:I cs_helpriga:S cs_tipmovr:I cs_conto:I cs_darave:S=_ cs_cksegno:S=0 cs_propobb:S=N cs_tipoop:I cs_autdescau:I cs_accperi:S=N " &
@@ -33,7 +33,7 @@ Partial Public Class CLECGPRIN
       "INCIVADIFF|id_riga:I id_datregf:T id_numregf:I id_rigaregf:I id_importo:D",
       "SALDI|rx_datdoc:T rx_alfdoc:S=_ rx_numdoc:I rx_netto:D rx_residuo:D rx_datreg:T rx_numreg:I rx_rigareg:I rt_progr:I"}
 
-   ''' <summary>Builds a table from "name:type[=default]" items (I integer, D decimal, S text, T date; "_" stands for a blank).</summary>
+   ''' <summary>Builds a table from "name:type[=default]" items (names as the grids' FieldName) (I integer, D decimal, S text, T date; "_" stands for a blank).</summary>
    Protected Shared Function NuovaTabella(ByVal strDef As String) As DataTable
       Dim s() As String = strDef.Split("|"c)
       Dim dt As New DataTable(s(0))
@@ -47,9 +47,14 @@ Partial Public Class CLECGPRIN
       Return dt
    End Function
 
-   ''' <summary>Creates the tables of dsPrin the first time and hooks the validation of the journal and VAT rows.</summary>
+   ''' <summary>Creates the tables of dsPrin the first time and hooks the validation of the journal and VAT rows; later they are emptied.</summary>
    Protected Sub CreaTabelle()
-      If dsPrin.Tables.Contains("PRINOT") Then Return
+      If dsPrin.Tables.Contains("PRINOT") Then
+         For Each dt As DataTable In dsPrin.Tables
+            dt.Clear()
+         Next
+         Return
+      End If
       For Each strDef As String In strColonne
          dsPrin.Tables.Add(NuovaTabella(strDef))
       Next
@@ -412,11 +417,11 @@ Partial Public Class CLECGPRIN
    Private Sub Moviva_ColumnChanged(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
       If NonValidare Then Return
       Dim dr As DataRow = e.Row
-      drIvaCorrente = dr
       bInCalcolo = True
       Try
          Select Case e.Column.ColumnName.ToLower
             Case "mi_codiva"
+               drIvaCorrente = dr
                Dim dt As DataTable = oApp.DbQuery("SELECT * FROM TABCIVA WHERE codditt = @p0 AND tb_codciva = @p1", strDitta, NTSCInt(dr!mi_codiva))
                If dt.Rows.Count > 0 Then
                   dr!xx_desciva = NTSCStr(dt.Rows(0)!tb_desciva) : dr!mi_aliqiva = NTSCDec(dt.Rows(0)!tb_aliq) : dr!mi_indetr = NTSCDec(dt.Rows(0)!tb_indetr)
@@ -424,13 +429,14 @@ Partial Public Class CLECGPRIN
                   dr!xx_desciva = "" : dr!mi_aliqiva = 0 : dr!mi_indetr = 0
                End If
                CalcolaImposta(dr)
-            Case "mi_imponib" : CalcolaImposta(dr)
+            Case "mi_imponib" : drIvaCorrente = dr : CalcolaImposta(dr)
             Case "mi_imponibval"
+               drIvaCorrente = dr
                dr!mi_impval = ArrDblEcc(NTSCDec(dr!mi_imponibval) * NTSCDec(dr!mi_aliqiva) / 100, TrovaNdec(nValuta))
                If dCambio <> 0 Then dr!mi_imponib = ArrDblEcc(NTSCDec(dr!mi_imponibval) / dCambio, oApp.NDecImporti) : CalcolaImposta(dr)
             Case "mi_impval" : If dCambio <> 0 Then dr!mi_importo = ArrDblEcc(NTSCDec(dr!mi_impval) / dCambio, oApp.NDecImporti)
             Case "mi_conto" : dr!xx_descr1 = DescrConto(NTSCInt(dr!mi_conto))
-            Case "mi_importo", "mi_indetr", "mi_darave"
+            Case "mi_importo", "mi_indetr", "mi_darave" : drIvaCorrente = dr
             Case Else : Return
          End Select
       Finally
@@ -461,6 +467,7 @@ Partial Public Class CLECGPRIN
    Public Function TestPreSalvaRigaIva() As Boolean
       Dim dr As DataRow = drIvaCorrente
       If dr Is Nothing OrElse dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then Return True
+      If NTSCInt(dr!mi_codiva) = 0 And NTSCDec(dr!mi_imponib) = 0 And NTSCDec(dr!mi_importo) = 0 Then Return True
       If NTSCInt(dr!mi_codiva) = 0 Then Return Errore("Indicare il codice IVA")
       If NTSCInt(dr!mi_conto) = 0 Then Return Errore("Indicare il conto IVA")
       If NTSCDec(dr!mi_imponib) = 0 And NTSCDec(dr!mi_importo) = 0 Then Return Errore("Indicare l'imponibile")

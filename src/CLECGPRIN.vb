@@ -130,9 +130,6 @@ Partial Public Class CLECGPRIN
                         ByRef nEscomp As Integer, ByVal nModuliSup As Integer) As Boolean
       Me.dsPrin = dsPrin
       CreaTabelle()
-      For Each dt As DataTable In dsPrin.Tables
-         dt.Clear()
-      Next
       AzzeraTestata()
       RiempiCaucset(Nothing)
       bCa2 = (nModuliSup And 128) <> 0
@@ -266,13 +263,9 @@ Partial Public Class CLECGPRIN
       oApp.DbExec("DELETE FROM TABREGB WHERE codditt = @p0 AND tb_anno = @p1 AND tb_numreg = @p2", strDitta, nEscompCorr, lNumeroReg)
    End Sub
 
-   ''' <summary>Discards the changes of the current registration: its tables are emptied and the header reset.</summary>
+   ''' <summary>Discards the changes of the current registration: its tables start again empty and the header is reset.</summary>
    Public Sub Ripristina()
-      If dsPrin IsNot Nothing Then
-         For Each dt As DataTable In dsPrin.Tables
-            dt.Clear()
-         Next
-      End If
+      If dsPrin IsNot Nothing Then CreaTabelle()
       AzzeraTestata()
       PrinIsChanged = False
    End Sub
@@ -300,8 +293,8 @@ Partial Public Class CLECGPRIN
       If NTSCStr(dttTabcauc.Rows(0)!tb_obbddoc) = "S" And strDatdoc.Trim = "" Then Return Errore("Data documento obbligatoria")
       If bRegistrazIva Then
          If lContoCF = 0 Then Return Errore("Indicare il conto cliente/fornitore")
-         If dsPrin.Tables("MOVIVA").Rows.Count = 0 Then Return Errore("Indicare almeno una riga IVA")
-         For Each dr As DataRow In dsPrin.Tables("MOVIVA").Rows
+         If RigheIva().Length = 0 Then Return Errore("Indicare almeno una riga IVA")
+         For Each dr As DataRow In RigheIva()
             If NTSCInt(dr!mi_codiva) = 0 Then Return Errore("Indicare il codice IVA su ogni riga IVA")
          Next
          If bCheckDatregIVA AndAlso strDatdoc.Trim <> "" AndAlso NTSCDate(strDatdoc) > NTSCDate(strDatreg) Then
@@ -345,6 +338,11 @@ Partial Public Class CLECGPRIN
                            "((pn_tregiva1 = @p2 AND pn_regiva1 = @p3 AND pn_alfpro1 = @p4 AND pn_numpro1 = @p5) OR " &
                            "(pn_tregiva2 = @p2 AND pn_regiva2 = @p3 AND pn_alfpro2 = @p4 AND pn_numpro2 = @p5)) LIMIT 1",
                            strDitta, NTSCDate(strDatreg).Year, strTregiva, nRegiva, strAlfpro, nNumpro, NTSCDate(strDatregOrig), lNumeroReg) IsNot Nothing
+   End Function
+
+   ''' <summary>The VAT rows in order, without the blank one a grid holds for a new row.</summary>
+   Protected Function RigheIva() As DataRow()
+      Return dsPrin.Tables("MOVIVA").Select("mi_codiva <> 0 OR mi_imponib <> 0 OR mi_importo <> 0", "mi_riga")
    End Function
 
    ''' <summary>The live journal rows typed by the user (pn_riga > 0).</summary>
@@ -462,7 +460,7 @@ Partial Public Class CLECGPRIN
                Inserisci("PRINOT", "pn_", dr, oTesta)
             Next
             Dim n As Integer = 0
-            For Each dr As DataRow In dsPrin.Tables("MOVIVA").Select("", "mi_riga")
+            For Each dr As DataRow In RigheIva()
                n += 1
                dr!mi_riga = n
                Inserisci("MOVIVA", "mi_", dr, New Dictionary(Of String, Object) From {{"codditt", strDitta}, {"mi_datreg", dtDat}, {"mi_numreg", lNumeroReg}})
@@ -497,7 +495,7 @@ Partial Public Class CLECGPRIN
    Protected Sub Inserisci(ByVal strTab As String, ByVal strPrefisso As String, ByVal dr As DataRow, ByVal oFissi As Dictionary(Of String, Object))
       Dim oVal As New Dictionary(Of String, Object)(oFissi)
       For Each col As DataColumn In dr.Table.Columns
-         If col.ColumnName.StartsWith(strPrefisso) And Not oVal.ContainsKey(col.ColumnName) Then oVal(col.ColumnName) = dr(col)
+         If col.ColumnName.StartsWith(strPrefisso, StringComparison.OrdinalIgnoreCase) And Not oVal.ContainsKey(col.ColumnName) Then oVal(col.ColumnName) = dr(col)
       Next
       Dim oPar As New List(Of Object)
       For Each o As Object In oVal.Values

@@ -127,4 +127,22 @@ Public Class DataTests
       frm = Apri(Of FRMCGFILE)()
       Assert.Equal(strFile, frm.edFile.Text)
    End Sub
+
+   <Fact>
+   Public Sub F5OnTheDeclarationNumberPicksFromTheLookup()
+      oApp.DbExec("INSERT INTO DICHINT (codditt, di_conto, di_anno, di_numero, di_descr, di_dtinizio, di_dtfine) VALUES ('DEMO', 11000002, 2026, 2, 'Seconda', @p0, @p1)",
+                  New Date(2026, 1, 1), New Date(2026, 12, 31))
+      Dim frm As FRMCGDICH = Apri(Of FRMCGDICH)()
+      frm.ds = New DataSet
+      frm.ds.Tables.Add("MOVIVA").Rows.Add()
+      frm.nConto = 11000002
+      frm.strDatreg = "15/03/2026"
+      frm.edDianno.Text = "2026"
+      frm.edDinumero.Focus()
+      Application.DoEvents()
+      Dim codici As List(Of String) = Zoom(Sub() frm.FRMCGDICH_KeyDown(frm, New KeyEventArgs(Keys.F5)), "2")
+      Assert.Equal(New String() {"1", "2"}, codici.ToArray)
+      Assert.Equal("2", frm.edDinumero.Text)
+      Assert.Equal("2026", frm.edDianno.Text)
+   End Sub
 End Class

@@ -86,10 +86,10 @@ Public MustInherit Class TestBase
    End Function
 
    ''' <summary>Runs action on the next window of type T that opens (a modal dialog waits for it), then closes it.</summary>
-   Protected Sub AlProssimo(Of T As Form)(ByVal action As Action(Of T))
+   Protected Sub AlProssimo(Of T As Form)(ByVal action As Action(Of T), Optional ByVal frmEscluso As Form = Nothing)
       Dim tmr As New Timer With {.Interval = 30}
       AddHandler tmr.Tick, Sub()
-                              Dim frm As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                              Dim frm As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso f IsNot frmEscluso)
                               If frm Is Nothing Then Return
                               tmr.Stop()
                               tmr.Dispose()
