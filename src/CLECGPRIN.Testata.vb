@@ -107,6 +107,8 @@ Partial Public Class CLECGPRIN
 
    Protected Function ValidaRegistro(ByVal nSlot As Integer, ByVal nRegiva As Integer, ByRef strDesAttivita As String, ByRef bNoProtocollo As Boolean,
                                      ByRef bDisabilita As Boolean) As Boolean
+      ' Without a VAT causale (none chosen yet, or one without this register) there is no register to check.
+      If NTSCStr(If(nSlot = 1, strTregiva1, strTregiva2)).Trim = "" Then Return True
       Dim dr As DataRow = LeggiRegistro(nSlot, nRegiva)
       If dr Is Nothing Then
          Return Errore("Registro IVA " & nRegiva & " (" & If(nSlot = 1, strTregiva1, strTregiva2) & ") inesistente")

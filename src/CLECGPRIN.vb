@@ -197,6 +197,7 @@ Partial Public Class CLECGPRIN
                dsPrin.Tables(s(0)).Rows.Add(dr)
             Next
          Next
+         ApriScadenze(dtDat, nNumreg) : ApriRitenute(dtDat, nNumreg) : ApriCespiti(dtDat, nNumreg)
          Dim drCf() As DataRow = dsPrin.Tables("PRINOT").Select("pn_riga > 0", "pn_riga")
          If bRegistrazIva AndAlso drCf.Length > 0 Then
             lContoCF = NTSCInt(drCf(0)!pn_conto)
@@ -279,7 +280,7 @@ Partial Public Class CLECGPRIN
    Public Function TestPresalva(ByVal strTipoAgg As String) As Boolean
       If strTipoAgg = "D" Then
          If bRegNonModifCanc Then Return Errore("La registrazione appartiene ad un esercizio chiuso: non può essere cancellata")
-         Return True
+         Return TestCollegati(strTipoAgg)
       End If
       If bRegNonModifCanc Then Return Errore("La registrazione appartiene ad un esercizio chiuso: non può essere modificata")
       If dttTabcauc.Rows.Count = 0 Then Return Errore("Indicare la causale contabile")
@@ -324,7 +325,37 @@ Partial Public Class CLECGPRIN
          Return Errore("Registrazione non quadrata: totale dare " & dDare.ToString("#,##0.00") & ", totale avere " & dAvere.ToString("#,##0.00") &
                        ", differenza " & (dDare - dAvere).ToString("#,##0.00"))
       End If
-      Return True
+      Return TestCollegati(strTipoAgg)
+   End Function
+
+   ' Each area of the other partial files (due dates, withholding and professionals, fixed assets and second-hand
+   ' goods) loads in Apri, checks in TestPresalva and writes in Salva, within its transaction, what it links to the
+   ' registration.
+   Partial Private Sub ApriScadenze(ByVal dtDat As Date, ByVal nNumreg As Integer)
+   End Sub
+   Partial Private Sub ApriRitenute(ByVal dtDat As Date, ByVal nNumreg As Integer)
+   End Sub
+   Partial Private Sub ApriCespiti(ByVal dtDat As Date, ByVal nNumreg As Integer)
+   End Sub
+   Partial Private Sub TestPresalvaScadenze(ByVal strTipoAgg As String, ByRef bOk As Boolean)
+   End Sub
+   Partial Private Sub TestPresalvaRitenute(ByVal strTipoAgg As String, ByRef bOk As Boolean)
+   End Sub
+   Partial Private Sub TestPresalvaCespiti(ByVal strTipoAgg As String, ByRef bOk As Boolean)
+   End Sub
+   Partial Private Sub SalvaScadenze(ByVal strTipoAgg As String, ByVal dtOrig As Date)
+   End Sub
+   Partial Private Sub SalvaRitenute(ByVal strTipoAgg As String, ByVal dtOrig As Date)
+   End Sub
+   Partial Private Sub SalvaCespiti(ByVal strTipoAgg As String, ByVal dtOrig As Date)
+   End Sub
+
+   Private Function TestCollegati(ByVal strTipoAgg As String) As Boolean
+      Dim bOk As Boolean = True
+      TestPresalvaScadenze(strTipoAgg, bOk)
+      If bOk Then TestPresalvaRitenute(strTipoAgg, bOk)
+      If bOk Then TestPresalvaCespiti(strTipoAgg, bOk)
+      Return bOk
    End Function
 
    Protected Function Errore(ByVal strMsg As String) As Boolean
@@ -481,6 +512,7 @@ Partial Public Class CLECGPRIN
                End If
             End If
          End If
+         SalvaScadenze(strTipoAgg, dtOrig) : SalvaRitenute(strTipoAgg, dtOrig) : SalvaCespiti(strTipoAgg, dtOrig)
          oApp.DbExec("DELETE FROM TABREGB WHERE codditt = @p0 AND tb_anno = @p1 AND tb_numreg = @p2", strDitta, nEscompCorr, lNumeroReg)
          oApp.CommitTrans()
       Catch

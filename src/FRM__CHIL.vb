@@ -99,6 +99,23 @@ Public Class FRM__CHIL
       SelectNextControl(ctrl, True, True, True, True)
    End Sub
 
+   ' Closing validates the focused field only (Mono validates every field of the form, hidden ones too).
+   Private bInChiusura As Boolean = False
+
+   Protected Overrides Sub WndProc(ByRef m As Message)
+      bInChiusura = m.Msg = &H10
+      Try
+         MyBase.WndProc(m)
+      Finally
+         bInChiusura = False
+      End Try
+   End Sub
+
+   Public Overrides Function ValidateChildren() As Boolean
+      If bInChiusura Then Return ActiveControl Is Nothing OrElse Not ActiveControl.Visible OrElse Validate()
+      Return MyBase.ValidateChildren()
+   End Function
+
    Protected Overrides Sub OnControlAdded(ByVal e As ControlEventArgs)
       MyBase.OnControlAdded(e)
       AddHandler e.Control.Enter, AddressOf NTSControlEnter
