@@ -148,8 +148,8 @@ Partial Public Class FRMCGCEMO
             ' The quantity is a whole number of up to 9 digits, ranging from 0 to 999999999.
             me_quant.NTSSetParamNUM(oMenu, oApp.Tr(Me, 128744394116142000, "Quantità"), "0", 9, 0, 999999999)
 
-            me_tipoamm.NTSSetParamCMB(oMenu, oApp.Tr(Me, 128744394128154000, "Tipo amm.to Fiscale"), dtb, "cod", "val")
-            me_civtipoamm.NTSSetParamCMB(oMenu, oApp.Tr(Me, 128744394166530000, "Tipo amm.to Civilistico"), dtbCIVIL, "cod", "val")
+            me_tipoamm.NTSSetParamCMB(oMenu, oApp.Tr(Me, 128744394128154000, "Tipo amm.to Fiscale"), dtb, "val", "cod")
+            me_civtipoamm.NTSSetParamCMB(oMenu, oApp.Tr(Me, 128744394166530000, "Tipo amm.to Civilistico"), dtbCIVIL, "val", "cod")
             ' The rates are percentages limited to 0 to 100 and formatted like amounts.
             me_aliq.NTSSetParamNUM(oMenu, oApp.Tr(Me, 128449651212181067, "Aliquota Amm.to Fiscale"), oApp.FormatImporti, 6, 0, 100)
             me_aliqant.NTSSetParamNUM(oMenu, oApp.Tr(Me, 128454945461180000, "Aliquota Amm.to Fiscale anticipata"), oApp.FormatImporti, 6, 0, 100)

@@ -90,13 +90,19 @@ Namespace DevExpress.XtraGrid
       End Sub
    End Class
 
-   ''' <summary>The DataGridView inside a GridControl: Enter goes to the view (next column) after the form's key preview.</summary>
+   ''' <summary>
+   ''' The DataGridView inside a GridControl, in virtual mode: the view gives and stores the values and keeps its own
+   ''' new item row. Enter goes to the view (next column) after the form's key preview.
+   ''' </summary>
    Friend Class GridDataGridView
       Inherits DataGridView
       Friend View As GridView
+      Private bInBase As Boolean
 
       Public Sub New()
          AutoGenerateColumns = False
+         AllowUserToAddRows = False
+         VirtualMode = True
          MultiSelect = False
          SelectionMode = DataGridViewSelectionMode.CellSelect
          RowHeadersWidth = 24
@@ -114,16 +120,25 @@ Namespace DevExpress.XtraGrid
       ''' <summary>Every move of the current cell (keys, mouse, code) passes here: leaving an edited row asks the view.</summary>
       Protected Overrides Function SetCurrentCellAddressCore(ByVal columnIndex As Integer, ByVal rowIndex As Integer, ByVal setAnchorCellAddress As Boolean,
                                                              ByVal validateCurrentCell As Boolean, ByVal throughMouseClick As Boolean) As Boolean
+         If View Is Nothing OrElse bInBase Then Return MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
          Dim nOld As Integer = CurrentCellAddress.Y
-         If View Is Nothing OrElse nOld < 0 OrElse nOld >= Rows.Count OrElse rowIndex = nOld Then Return MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
-         If Not View.RowLeaving(nOld) Then Return False
-         Dim bEdited As Boolean = View.EditedRow = nOld
-         Dim nHandle As Integer = If(Rows(nOld).IsNewRow, GridControl.NewItemRowHandle, nOld)
-         Dim drv As DataRowView = TryCast(Rows(nOld).DataBoundItem, DataRowView)
-         If drv IsNot Nothing AndAlso drv.IsNew Then nHandle = GridControl.NewItemRowHandle
-         If Not MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick) Then Return False
-         If bEdited Then View.RowLeft(nHandle, drv)
-         Return True
+         Dim bLeave As Boolean = nOld >= 0 AndAlso nOld < RowCount AndAlso rowIndex <> nOld AndAlso Not View.Syncing
+         Dim bDone As Boolean
+         View.nHold += 1
+         Try
+            If bLeave AndAlso Not View.RowLeaving(nOld) Then Return False
+            bInBase = True
+            Try
+               bDone = MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
+            Finally
+               bInBase = False
+            End Try
+            View.RowLeft(bDone AndAlso bLeave)
+         Finally
+            View.nHold -= 1
+         End Try
+         View.RaiseFocusEvents()
+         Return bDone
       End Function
 
       Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
@@ -270,20 +285,24 @@ Namespace DevExpress.XtraGrid.Views.Grid
    End Class
 
    ''' <summary>
-   ''' The view of a GridControl. Row handles are the grid's row indexes; the new item row (the empty row at the
-   ''' bottom, and a row being added there until it is stored) has GridControl.NewItemRowHandle.
+   ''' The view of a GridControl. Row handles are the indexes of the rows of the bound list; the new item row (the
+   ''' empty row at the bottom) has GridControl.NewItemRowHandle, and so has the row entered there until it is left:
+   ''' that row joins the bound table when its first value is entered.
    ''' </summary>
    Public Class GridView
       Inherits BaseView
 
       Private oGrid As GridControl
       Private WithEvents dgv As GridDataGridView
-      Private bBinding, bInFocusEvent As Boolean
-      Private nEditedRow As Integer = -1
+      Private WithEvents bs As BindingSource
+      Private bSyncing, bInFocusEvent, bSettingPosition, bAddingNew As Boolean
+      Private nNewShown As Integer = -1, nLastPosition As Integer = -1
+      Friend nHold As Integer
+      Private drNew, drEdited, drLeaving As DataRow
+      Private nLeavingHandle As Integer
       Private nPrevRow As Integer = GridControl.InvalidRowHandle
       Private oPrevRow As DataRow
       Private oPrevCol As GridColumn
-      Private oPending As DataGridViewCell
 
       Public ReadOnly Property Columns As GridColumnCollection
       Public ReadOnly Property OptionsView As New GridOptionsView
@@ -331,19 +350,26 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
       Friend Overrides Sub Bind()
          If dgv Is Nothing Then Return
-         bBinding = True
+         Dim src As Object = oGrid.DataSource
+         Dim bsNew As BindingSource = If(TryCast(src, BindingSource), If(src Is Nothing, Nothing, New BindingSource(src, "")))
+         If bsNew IsNot bs Then
+            bs = bsNew
+            drNew = Nothing
+            drEdited = Nothing
+         End If
+         bSyncing = True
          Try
-            dgv.DataSource = Nothing
             dgv.Columns.Clear()
             For Each col As GridColumn In Columns.OrderBy(Function(c) If(c.VisibleIndex < 0, Integer.MaxValue, c.VisibleIndex))
-               dgv.Columns.Add(col.CreateGridColumn())
+               Dim dgc As DataGridViewColumn = col.CreateGridColumn()
+               Dim dc As DataColumn = DataColumnOf(col)
+               If dc IsNot Nothing Then dgc.ValueType = dc.DataType
+               dgv.Columns.Add(dgc)
             Next
-            dgv.DataSource = oGrid.DataSource
-            ApplyOptions()
          Finally
-            bBinding = False
+            bSyncing = False
          End Try
-         nEditedRow = -1
+         ApplyOptions()
          RaiseFocusEvents()
       End Sub
 
@@ -355,7 +381,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
       ''' <summary>Applies the options of the view and of its columns to the grid.</summary>
       Public Sub ApplyOptions()
          If dgv Is Nothing Then Return
-         dgv.AllowUserToAddRows = OptionsBehavior.Editable AndAlso OptionsBehavior.AllowAddRows AndAlso OptionsView.NewItemRowPosition <> NewItemRowPosition.None
          dgv.AllowUserToDeleteRows = OptionsBehavior.Editable AndAlso OptionsBehavior.AllowDeleteRows
          dgv.ReadOnly = Not OptionsBehavior.Editable
          dgv.StandardTab = Not OptionsNavigation.UseTabKey
@@ -367,6 +392,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
          For Each col As GridColumn In Columns
             col.Apply()
          Next
+         SyncRows()
       End Sub
 
       Friend Function CanEditColumn(ByVal col As GridColumn) As Boolean
@@ -387,30 +413,93 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
 #Region " Rows and handles "
 
-      Private Function IsPendingNew(ByVal i As Integer) As Boolean
-         Dim drv As DataRowView = TryCast(dgv.Rows(i).DataBoundItem, DataRowView)
-         Return dgv.Rows(i).IsNewRow OrElse (drv IsNot Nothing AndAlso drv.IsNew)
+      Private ReadOnly Property Table As DataTable
+         Get
+            Return TryCast(bs?.List, DataView)?.Table
+         End Get
+      End Property
+
+      ''' <summary>The table column of a grid column, matched by name whatever its case.</summary>
+      Private Function DataColumnOf(ByVal col As GridColumn) As DataColumn
+         Dim dt As DataTable = Table
+         If dt Is Nothing OrElse col Is Nothing OrElse Not dt.Columns.Contains(col.FieldName) Then Return Nothing
+         Return dt.Columns(col.FieldName)
       End Function
 
+      Friend ReadOnly Property Syncing As Boolean
+         Get
+            Return bSyncing
+         End Get
+      End Property
+
+      Private ReadOnly Property DataCount As Integer
+         Get
+            Return If(bs Is Nothing, 0, bs.Count)
+         End Get
+      End Property
+
+      ''' <summary>Index of the empty new item row (after the rows of the list), -1 when rows may not be added.</summary>
+      Private ReadOnly Property NewRowIndex As Integer
+         Get
+            If Table Is Nothing OrElse Not (OptionsBehavior.Editable AndAlso OptionsBehavior.AllowAddRows AndAlso OptionsView.NewItemRowPosition <> NewItemRowPosition.None) Then Return -1
+            Return DataCount
+         End Get
+      End Property
+
+      Private Function DrvAt(ByVal i As Integer) As DataRowView
+         If i < 0 OrElse i >= DataCount Then Return Nothing
+         Dim drv As DataRowView = TryCast(bs(i), DataRowView)
+         If drv Is Nothing OrElse drv.Row.RowState = DataRowState.Deleted Then Return Nothing
+         Return drv
+      End Function
+
+      ''' <summary>Shows as many rows as the list has, plus the new item row; forgets rows no longer in the list.</summary>
+      Private Sub SyncRows()
+         If dgv Is Nothing Then Return
+         If drNew IsNot Nothing AndAlso (drNew.RowState = DataRowState.Detached OrElse drNew.RowState = DataRowState.Deleted) Then drNew = Nothing
+         If drEdited IsNot Nothing AndAlso (drEdited.RowState = DataRowState.Detached OrElse drEdited.RowState = DataRowState.Deleted) Then drEdited = Nothing
+         If dgv.ColumnCount = 0 Then Return
+         Dim n As Integer = DataCount + If(NewRowIndex >= 0, 1, 0)
+         Dim bOnNewRow As Boolean = nNewShown >= 0 AndAlso CurrentIndex = nNewShown AndAlso Not bAddingNew
+         nNewShown = NewRowIndex
+         Dim bOld As Boolean = bSyncing
+         bSyncing = True
+         Try
+            If dgv.RowCount <> n Then dgv.RowCount = n
+            If bOnNewRow AndAlso nNewShown >= 0 Then SetCurrent(nNewShown, FocusedColumn)
+            If dgv.CurrentCell Is Nothing AndAlso n > 0 Then SetCurrent(0, FocusedColumn)
+         Finally
+            bSyncing = bOld
+         End Try
+         dgv.Invalidate()
+      End Sub
+
+      ''' <summary>Grid index of the focused row, -1 if none.</summary>
+      Private ReadOnly Property CurrentIndex As Integer
+         Get
+            Return If(dgv?.CurrentCell Is Nothing, -1, dgv.CurrentCell.RowIndex)
+         End Get
+      End Property
+
       Private Function HandleOf(ByVal i As Integer) As Integer
-         If dgv Is Nothing OrElse i < 0 OrElse i >= dgv.Rows.Count Then Return GridControl.InvalidRowHandle
-         Return If(IsPendingNew(i), GridControl.NewItemRowHandle, i)
+         If i >= 0 AndAlso i = NewRowIndex Then Return GridControl.NewItemRowHandle
+         Dim drv As DataRowView = DrvAt(i)
+         If drv Is Nothing Then Return GridControl.InvalidRowHandle
+         Return If(drv.Row Is drNew OrElse drv.IsNew, GridControl.NewItemRowHandle, i)
       End Function
 
       Private Function IndexOf(ByVal nHandle As Integer) As Integer
          If dgv Is Nothing Then Return -1
-         If nHandle >= 0 Then Return If(nHandle < dgv.Rows.Count, nHandle, -1)
+         If nHandle >= 0 Then Return If(nHandle < DataCount, nHandle, -1)
          If nHandle <> GridControl.NewItemRowHandle Then Return -1
-         For i As Integer = 0 To dgv.Rows.Count - 1
-            If IsPendingNew(i) Then Return i
+         For i As Integer = 0 To DataCount - 1
+            If HandleOf(i) = GridControl.NewItemRowHandle Then Return i
          Next
-         Return -1
+         Return NewRowIndex
       End Function
 
       Public Function GetDataRow(ByVal rowHandle As Integer) As DataRow
-         Dim i As Integer = IndexOf(rowHandle)
-         If i < 0 Then Return Nothing
-         Return TryCast(dgv.Rows(i).DataBoundItem, DataRowView)?.Row
+         Return DrvAt(IndexOf(rowHandle))?.Row
       End Function
 
       ''' <summary>Rows shown, the new item row included.</summary>
@@ -418,18 +507,16 @@ Namespace DevExpress.XtraGrid.Views.Grid
          Get
             If dgv Is Nothing Then Return 0
             Dim n As Integer = 0
-            For i As Integer = 0 To dgv.Rows.Count - 1
-               If Not IsPendingNew(i) Then n += 1
+            For i As Integer = 0 To DataCount - 1
+               If HandleOf(i) <> GridControl.NewItemRowHandle Then n += 1
             Next
-            Return n + If(dgv.AllowUserToAddRows OrElse IndexOf(GridControl.NewItemRowHandle) >= 0, 1, 0)
+            Return n + If(IndexOf(GridControl.NewItemRowHandle) >= 0, 1, 0)
          End Get
       End Property
 
       Public Property FocusedRowHandle As Integer
          Get
-            If oPending IsNot Nothing Then Return HandleOf(oPending.RowIndex)
-            If dgv Is Nothing OrElse dgv.CurrentCell Is Nothing Then Return GridControl.InvalidRowHandle
-            Return HandleOf(dgv.CurrentCell.RowIndex)
+            Return HandleOf(CurrentIndex)
          End Get
          Set(ByVal value As Integer)
             SetCurrent(IndexOf(value), FocusedColumn)
@@ -438,13 +525,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
       Public Property FocusedColumn As GridColumn
          Get
-            If oPending IsNot Nothing Then Return ColumnOf(oPending.ColumnIndex)
             If dgv Is Nothing OrElse dgv.CurrentCell Is Nothing Then Return Nothing
             Return ColumnOf(dgv.CurrentCell.ColumnIndex)
          End Get
          Set(ByVal value As GridColumn)
-            Dim i As Integer = If(oPending IsNot Nothing, oPending.RowIndex, If(dgv?.CurrentCell Is Nothing, If(dgv?.Rows.Count > 0, 0, -1), dgv.CurrentCell.RowIndex))
-            SetCurrent(i, value)
+            SetCurrent(Math.Max(CurrentIndex, 0), value)
          End Set
       End Property
 
@@ -453,36 +538,19 @@ Namespace DevExpress.XtraGrid.Views.Grid
          Return TryCast(dgv.Columns(nIndex).Tag, GridColumn)
       End Function
 
-      ''' <summary>Moves the focus; inside a focus event the move is done as soon as the grid has finished its own.</summary>
+      ''' <summary>Moves the focus; it stays where it is when the row being left refuses to be stored.</summary>
       Private Sub SetCurrent(ByVal nRow As Integer, ByVal col As GridColumn)
-         If dgv Is Nothing OrElse nRow < 0 OrElse nRow >= dgv.Rows.Count Then Return
+         If dgv Is Nothing OrElse nRow < 0 OrElse nRow >= dgv.RowCount Then Return
          If col Is Nothing OrElse col.DgvColumn Is Nothing OrElse Not col.DgvColumn.Visible Then col = Columns.FirstOrDefault(Function(c) c.DgvColumn IsNot Nothing AndAlso c.DgvColumn.Visible)
          If col Is Nothing Then Return
-         Dim cell As DataGridViewCell = dgv.Rows(nRow).Cells(col.DgvColumn.Index)
-         If bInFocusEvent AndAlso dgv.IsHandleCreated Then
-            oPending = cell
-            dgv.BeginInvoke(New Action(AddressOf ApplyPending))
-            Return
-         End If
          Try
-            dgv.CurrentCell = cell
-         Catch ex As InvalidOperationException
-            ' The row being left refused to be stored: the focus stays where it is.
-         End Try
-      End Sub
-
-      Private Sub ApplyPending()
-         Dim cell As DataGridViewCell = oPending
-         oPending = Nothing
-         If cell Is Nothing OrElse cell.DataGridView Is Nothing Then Return
-         Try
-            dgv.CurrentCell = cell
+            dgv.CurrentCell = dgv.Rows(nRow).Cells(col.DgvColumn.Index)
          Catch ex As InvalidOperationException
          End Try
       End Sub
 
       Public Sub MoveLast()
-         Dim n As Integer = RowCount - If(dgv IsNot Nothing AndAlso dgv.AllowUserToAddRows, 2, 1)
+         Dim n As Integer = RowCount - If(NewRowIndex >= 0, 2, 1)
          FocusedRowHandle = If(n >= 0, n, GridControl.NewItemRowHandle)
       End Sub
 
@@ -491,11 +559,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
          If dgv Is Nothing Then Return
          Dim cols As List(Of GridColumn) = Columns.Where(Function(c) c.DgvColumn IsNot Nothing AndAlso CanFocusColumn(c)).OrderBy(Function(c) c.DgvColumn.DisplayIndex).ToList
          If cols.Count = 0 Then Return
-         Dim nRow As Integer = If(dgv.CurrentCell Is Nothing, 0, dgv.CurrentCell.RowIndex)
+         Dim nRow As Integer = Math.Max(CurrentIndex, 0)
          Dim n As Integer = cols.IndexOf(FocusedColumn) + 1
          If n >= cols.Count Then
             n = 0
-            If nRow + 1 < dgv.Rows.Count Then nRow += 1
+            If nRow + 1 < dgv.RowCount Then nRow += 1
          End If
          SetCurrent(nRow, cols(n))
       End Sub
@@ -526,9 +594,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
          End Set
       End Property
 
+      ''' <summary>The column the list is sorted on (a click on a header sorts it).</summary>
       Public ReadOnly Property SortedColumns As List(Of GridColumn)
          Get
-            Dim col As GridColumn = If(dgv?.SortedColumn Is Nothing, Nothing, ColumnOf(dgv.SortedColumn.Index))
+            Dim col As GridColumn = FindColumn(If(bs?.Sort, "").Split(","c)(0).Trim.Split(" "c)(0))
             Return If(col Is Nothing, New List(Of GridColumn), New List(Of GridColumn) From {col})
          End Get
       End Property
@@ -538,15 +607,49 @@ Namespace DevExpress.XtraGrid.Views.Grid
 #Region " Values "
 
       Private Function CellValue(ByVal i As Integer, ByVal col As GridColumn) As Object
-         If i < 0 OrElse col Is Nothing Then Return DBNull.Value
-         Dim dr As DataRow = TryCast(dgv.Rows(i).DataBoundItem, DataRowView)?.Row
-         If dr IsNot Nothing AndAlso dr.Table.Columns.Contains(col.FieldName) Then
-            Dim drv As DataRowView = CType(dgv.Rows(i).DataBoundItem, DataRowView)
-            Return drv(col.FieldName)
-         End If
-         If col.DgvColumn Is Nothing Then Return DBNull.Value
-         Return If(dgv.Rows(i).Cells(col.DgvColumn.Index).Value, DBNull.Value)
+         Dim drv As DataRowView = DrvAt(i)
+         If drv Is Nothing OrElse DataColumnOf(col) Is Nothing Then Return DBNull.Value
+         Return drv(col.FieldName)
       End Function
+
+      ''' <summary>
+      ''' Stores a value entered in row i as the user does: on the new item row the row joins the table first. The row
+      ''' counts as edited (validated and updated when left) and CellValueChanged is raised.
+      ''' </summary>
+      Private Sub StoreValue(ByVal i As Integer, ByVal col As GridColumn, ByVal value As Object)
+         Dim dc As DataColumn = DataColumnOf(col)
+         If dc Is Nothing OrElse i < 0 Then Return
+         If value Is Nothing OrElse (TypeOf value Is String AndAlso CStr(value) = "" AndAlso dc.DataType IsNot GetType(String)) Then value = DBNull.Value
+         Dim dr As DataRow = DrvAt(i)?.Row
+         Try
+            If dr Is Nothing Then
+               If i <> NewRowIndex Then Return
+               dr = Table.NewRow
+               drNew = dr
+               bAddingNew = True
+               Try
+                  Table.Rows.Add(dr)
+               Finally
+                  bAddingNew = False
+               End Try
+               Dim nRow As Integer = Enumerable.Range(0, DataCount).Where(Function(n) DrvAt(n)?.Row Is dr).DefaultIfEmpty(-1).First()
+               If nRow <> i AndAlso nRow >= 0 AndAlso CurrentIndex = i Then
+                  bSyncing = True
+                  SetCurrent(nRow, col)
+                  bSyncing = False
+               End If
+               i = nRow
+            End If
+            dr(dc) = value
+         Catch ex As Exception
+            If dr IsNot Nothing AndAlso dr Is drNew AndAlso dr IsNot drEdited Then dr.Delete()
+            ShowError(ex.Message)
+            Return
+         End Try
+         drEdited = dr
+         dgv.InvalidateRow(i)
+         RaiseEvent CellValueChanged(Me, New CellValueChangedEventArgs(HandleOf(i), col, CellValue(i, col)))
+      End Sub
 
       Private Function FindColumn(ByVal strField As String) As GridColumn
          Return Columns.FirstOrDefault(Function(c) String.Equals(c.FieldName, strField, StringComparison.OrdinalIgnoreCase))
@@ -557,8 +660,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
       End Function
 
       Public Function GetRowCellValue(ByVal rowHandle As Integer, ByVal strField As String) As Object
-         Dim dr As DataRow = GetDataRow(rowHandle)
-         If dr IsNot Nothing AndAlso dr.Table.Columns.Contains(strField) Then Return CType(dgv.Rows(IndexOf(rowHandle)).DataBoundItem, DataRowView)(strField)
+         Dim drv As DataRowView = DrvAt(IndexOf(rowHandle))
+         If drv IsNot Nothing AndAlso drv.Row.Table.Columns.Contains(strField) Then Return drv(strField)
          Return CellValue(IndexOf(rowHandle), FindColumn(strField))
       End Function
 
@@ -577,9 +680,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
       ''' <summary>The value of the focused cell as shown, formatted by its column.</summary>
       Public Function GetFocusedRowCellDisplayText(ByVal strField As String) As String
          Dim col As GridColumn = FindColumn(strField)
-         Dim i As Integer = IndexOf(FocusedRowHandle)
-         If i < 0 Then Return ""
-         If col?.DgvColumn IsNot Nothing Then Return Convert.ToString(dgv.Rows(i).Cells(col.DgvColumn.Index).FormattedValue)
+         If CurrentIndex < 0 Then Return ""
+         If col?.DgvColumn IsNot Nothing Then Return Convert.ToString(dgv.Rows(CurrentIndex).Cells(col.DgvColumn.Index).FormattedValue)
          Return Convert.ToString(GetRowCellValue(FocusedRowHandle, strField))
       End Function
 
@@ -591,28 +693,14 @@ Namespace DevExpress.XtraGrid.Views.Grid
          End Get
       End Property
 
-      ''' <summary>Puts a value into the focused cell as if the user had typed it (a new row starts on the new item row).</summary>
+      ''' <summary>Puts a value into the focused cell as if the user had typed it (on the new item row the row is added).</summary>
       Public Sub SetFocusedValue(ByVal value As Object)
-         If dgv Is Nothing OrElse dgv.CurrentCell Is Nothing Then Return
-         If dgv.CurrentCell.OwningRow.IsNewRow Then
-            dgv.BeginEdit(False)
-            dgv.NotifyCurrentCellDirty(True)
-            dgv.EndEdit()
-         End If
-         If dgv.IsCurrentCellInEditMode Then dgv.CancelEdit() : dgv.EndEdit()
-         dgv.CurrentCell.Value = If(value, DBNull.Value)
+         CancelEditing()
+         StoreValue(CurrentIndex, FocusedColumn, value)
       End Sub
 
       Public Sub SetRowCellValue(ByVal rowHandle As Integer, ByVal col As GridColumn, ByVal value As Object)
-         Dim i As Integer = IndexOf(rowHandle)
-         If i < 0 OrElse col Is Nothing Then Return
-         If col.DgvColumn IsNot Nothing Then
-            dgv.Rows(i).Cells(col.DgvColumn.Index).Value = If(value, DBNull.Value)
-         Else
-            CType(dgv.Rows(i).DataBoundItem, DataRowView)(col.FieldName) = If(value, DBNull.Value)
-            nEditedRow = i
-            RaiseEvent CellValueChanged(Me, New CellValueChangedEventArgs(rowHandle, col, value))
-         End If
+         StoreValue(IndexOf(rowHandle), col, value)
       End Sub
 
       ''' <summary>Stores the text of the open cell editor into the cell.</summary>
@@ -627,31 +715,42 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
       ''' <summary>Row edits are stored by the next row update; a row changed or removed by code counts as stored.</summary>
       Public Sub ForgetRowEdit()
-         nEditedRow = -1
+         drEdited = Nothing
       End Sub
 
 #End Region
 
 #Region " Grid events "
 
-      Private Sub RaiseFocusEvents()
-         If bBinding OrElse dgv Is Nothing OrElse bInFocusEvent Then Return
-         Dim nRow As Integer = FocusedRowHandle
-         Dim oRow As DataRow = GetDataRow(nRow)
-         Dim oCol As GridColumn = FocusedColumn
+      ''' <summary>Raises FocusedRowChanged / FocusedColumnChanged for the focus moves not told yet (after a move is complete).</summary>
+      Friend Sub RaiseFocusEvents()
+         If bSyncing OrElse dgv Is Nothing OrElse bInFocusEvent OrElse nHold > 0 Then Return
          bInFocusEvent = True
          Try
-            If nRow <> nPrevRow OrElse oRow IsNot oPrevRow Then
-               Dim nOld As Integer = nPrevRow
-               nPrevRow = nRow
-               oPrevRow = oRow
-               RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(nOld, nRow))
-            End If
-            If oCol IsNot oPrevCol Then
-               Dim oOld As GridColumn = oPrevCol
-               oPrevCol = oCol
-               RaiseEvent FocusedColumnChanged(Me, New FocusedColumnChangedEventArgs(oOld, oCol))
-            End If
+            For n As Integer = 1 To 10
+               Dim i As Integer = CurrentIndex
+               If i >= 0 AndAlso i < DataCount AndAlso bs.Position <> i Then
+                  bSettingPosition = True
+                  bs.Position = i
+                  bSettingPosition = False
+                  nLastPosition = bs.Position
+               End If
+               Dim nRow As Integer = FocusedRowHandle
+               Dim oRow As DataRow = GetDataRow(nRow)
+               Dim oCol As GridColumn = FocusedColumn
+               If nRow <> nPrevRow OrElse oRow IsNot oPrevRow Then
+                  Dim nOld As Integer = nPrevRow
+                  nPrevRow = nRow
+                  oPrevRow = oRow
+                  RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(nOld, nRow))
+               ElseIf oCol IsNot oPrevCol Then
+                  Dim oOld As GridColumn = oPrevCol
+                  oPrevCol = oCol
+                  RaiseEvent FocusedColumnChanged(Me, New FocusedColumnChangedEventArgs(oOld, oCol))
+               Else
+                  Exit For
+               End If
+            Next
          Finally
             bInFocusEvent = False
          End Try
@@ -661,14 +760,43 @@ Namespace DevExpress.XtraGrid.Views.Grid
          RaiseFocusEvents()
       End Sub
 
-      Private Sub dgv_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgv.CellValueChanged
-         If bBinding OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
-         nEditedRow = e.RowIndex
-         RaiseEvent CellValueChanged(Me, New CellValueChangedEventArgs(HandleOf(e.RowIndex), ColumnOf(e.ColumnIndex), dgv.Rows(e.RowIndex).Cells(e.ColumnIndex).Value))
+      Private Sub bs_ListChanged(ByVal sender As Object, ByVal e As ListChangedEventArgs) Handles bs.ListChanged
+         SyncRows()
+         RaiseFocusEvents()
+      End Sub
+
+      ''' <summary>The grid follows the current row of its binding source when code moves it (not when the list changes or the grid moves).</summary>
+      Private Sub bs_PositionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles bs.PositionChanged
+         If bSettingPosition OrElse bSyncing OrElse nHold > 0 OrElse dgv Is Nothing OrElse bs.Position = nLastPosition Then Return
+         nLastPosition = bs.Position
+         If dgv.RowCount <> DataCount + If(NewRowIndex >= 0, 1, 0) Then Return
+         If bs.Position >= 0 AndAlso CurrentIndex <> bs.Position Then SetCurrent(bs.Position, FocusedColumn)
+      End Sub
+
+      Private Sub dgv_CellValueNeeded(ByVal sender As Object, ByVal e As DataGridViewCellValueEventArgs) Handles dgv.CellValueNeeded
+         e.Value = CellValue(e.RowIndex, ColumnOf(e.ColumnIndex))
+      End Sub
+
+      Private Sub dgv_CellValuePushed(ByVal sender As Object, ByVal e As DataGridViewCellValueEventArgs) Handles dgv.CellValuePushed
+         StoreValue(e.RowIndex, ColumnOf(e.ColumnIndex), e.Value)
+      End Sub
+
+      Private Sub dgv_UserDeletingRow(ByVal sender As Object, ByVal e As DataGridViewRowCancelEventArgs) Handles dgv.UserDeletingRow
+         e.Cancel = True
+         Dim dr As DataRow = DrvAt(e.Row.Index)?.Row
+         If dr Is Nothing Then Return
+         ForgetRowEdit()
+         dr.Delete()
+      End Sub
+
+      Private Sub dgv_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles dgv.ColumnHeaderMouseClick
+         Dim col As GridColumn = ColumnOf(e.ColumnIndex)
+         If col Is Nothing OrElse DataColumnOf(col) Is Nothing OrElse col.OptionsColumn.AllowSort = DefaultBoolean.False OrElse Not bs.SupportsSorting Then Return
+         bs.Sort = col.FieldName & If(bs.Sort = col.FieldName, " DESC", "")
       End Sub
 
       Private Sub dgv_CellValidating(ByVal sender As Object, ByVal e As DataGridViewCellValidatingEventArgs) Handles dgv.CellValidating
-         If bBinding OrElse Not dgv.IsCurrentCellInEditMode OrElse Not dgv.IsCurrentCellDirty Then Return
+         If bSyncing OrElse Not dgv.IsCurrentCellInEditMode Then Return
          Dim col As GridColumn = ColumnOf(e.ColumnIndex)
          Dim strErr As String = If(col Is Nothing, "", col.CheckValue(Convert.ToString(e.FormattedValue)))
          If strErr = "" Then Return
@@ -685,26 +813,24 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
       ''' <summary>Before the focus leaves row nRow: an edited row is validated (ValidateRow); False keeps the focus in it.</summary>
       Friend Function RowLeaving(ByVal nRow As Integer) As Boolean
-         If bBinding OrElse nRow < 0 OrElse nRow >= dgv.Rows.Count Then Return True
          If dgv.IsCurrentCellInEditMode AndAlso Not dgv.EndEdit() Then Return False
-         If nEditedRow <> nRow Then Return True
+         Dim dr As DataRow = DrvAt(nRow)?.Row
+         If dr Is Nothing OrElse dr IsNot drEdited Then Return True
          Dim a As New RowAllowEventArgs(HandleOf(nRow), True)
          RaiseEvent ValidateRow(Me, a)
+         If a.Allow Then drLeaving = dr : nLeavingHandle = a.RowHandle
          Return a.Allow
       End Function
 
-      ''' <summary>After the focus left the edited row: the row is stored and RowUpdated raised.</summary>
-      Friend Sub RowLeft(ByVal nHandle As Integer, ByVal drv As DataRowView)
-         nEditedRow = -1
-         If drv IsNot Nothing AndAlso (drv.IsEdit OrElse drv.IsNew) Then drv.EndEdit()
-         RaiseEvent RowUpdated(Me, New RowObjectEventArgs(nHandle, drv?.Row))
+      ''' <summary>After the focus left the edited row (bLeft): the row is stored and RowUpdated raised.</summary>
+      Friend Sub RowLeft(ByVal bLeft As Boolean)
+         Dim dr As DataRow = drLeaving
+         drLeaving = Nothing
+         If Not bLeft OrElse dr Is Nothing Then Return
+         If dr Is drEdited Then drEdited = Nothing
+         If dr Is drNew Then drNew = Nothing
+         RaiseEvent RowUpdated(Me, New RowObjectEventArgs(nLeavingHandle, dr))
       End Sub
-
-      Friend ReadOnly Property EditedRow As Integer
-         Get
-            Return nEditedRow
-         End Get
-      End Property
 
       Private Sub dgv_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles dgv.CellFormatting
          If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
@@ -894,7 +1020,6 @@ Namespace DevExpress.XtraGrid.Columns
                DgvColumn = New DataGridViewTextBoxColumn
          End Select
          DgvColumn.Name = Name
-         DgvColumn.DataPropertyName = FieldName
          DgvColumn.Tag = Me
          Apply()
          Return DgvColumn
@@ -906,7 +1031,7 @@ Namespace DevExpress.XtraGrid.Columns
          DgvColumn.Visible = bVisible
          DgvColumn.Width = Math.Max(nWidth, 5)
          DgvColumn.ReadOnly = View Is Nothing OrElse Not View.CanEditColumn(Me)
-         DgvColumn.SortMode = If(OptionsColumn.AllowSort = DefaultBoolean.False, DataGridViewColumnSortMode.NotSortable, DataGridViewColumnSortMode.Automatic)
+         DgvColumn.SortMode = If(OptionsColumn.AllowSort = DefaultBoolean.False, DataGridViewColumnSortMode.NotSortable, DataGridViewColumnSortMode.Programmatic)
          DgvColumn.ToolTipText = ToolTip
          Dim st As DataGridViewCellStyle = DgvColumn.DefaultCellStyle
          st.Format = strFormat

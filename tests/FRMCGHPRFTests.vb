@@ -231,6 +231,66 @@ Public Class FRMCGHPRFTests
       Assert.Equal(3, grv.RowCount)
    End Sub
 
+   ''' <summary>The new item row reaches the table only with a value; a table emptied and refilled under a pending new row loses no row.</summary>
+   <Fact>
+   Public Sub Griglia_RigaNuovaSoloConUnValoreERiletturaDellaTabella()
+      Dim frm As FRMCGHPRF = NuovaForm("I", 80D, Saldi(Riga1, Riga2))
+      frm.Show()
+      Application.DoEvents()
+      Dim grv As SytaVan.NTSGridView = frm.grvZoom
+      Dim dt As DataTable = frm.ds.Tables("SALDI")
+      grv.Enabled = True
+      grv.NTSAllowUpdate = True
+      grv.NTSAllowInsert = True
+      frm.grZoom.Focus()
+      grv.NTSNuovo("")
+      grv.FocusedRowHandle = 0
+      Assert.Equal(0, grv.FocusedRowHandle)
+      Assert.Equal(2, dt.Rows.Count)
+      grv.NTSNuovo("")
+      grv.SetRowCellValue(GridControl.NewItemRowHandle, frm.rx_numdoc, 12)
+      Assert.Equal(3, dt.Rows.Count)
+      Assert.Equal(3, grv.RowCount)
+      Assert.Equal(GridControl.NewItemRowHandle, grv.FocusedRowHandle)
+
+      dt.Clear()
+      dt.Rows.Add(Riga1)
+      dt.Rows.Add(Riga2)
+      Assert.Equal(3, grv.RowCount)
+      Assert.Equal(11, grv.GetRowCellValue(1, "RX_NUMDOC"))
+      grv.FocusedRowHandle = 1
+      Assert.Equal(1, grv.FocusedRowHandle)
+      grv.NTSNuovo("rx_numdoc")
+      grv.SetFocusedValue(13)
+      grv.FocusedRowHandle = 0
+      Assert.Equal({10, 11, 13}, dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r!rx_numdoc)).ToArray)
+   End Sub
+
+   ''' <summary>A value typed in the cell editor is checked by its column (range) before it is stored.</summary>
+   <Fact>
+   Public Sub Griglia_ValoreDigitatoControllatoDallaColonna()
+      Dim frm As FRMCGHPRF = NuovaForm("I", 80D, Saldi(Riga1, Riga2))
+      frm.Show()
+      Application.DoEvents()
+      Dim grv As SytaVan.NTSGridView = frm.grvZoom
+      grv.Enabled = True
+      grv.NTSAllowUpdate = True
+      frm.rx_residuo.NTSSetParamNUM(oMenu, "Residuo", "#,##0.00", 20, 0, 100)
+      Dim dgv As DataGridView = CType(frm.grZoom.Controls(0), DataGridView)
+      frm.grZoom.Focus()
+      grv.FocusedRowHandle = 0
+      grv.FocusedColumn = frm.rx_residuo
+      For Each strText As String In {"150", "12,5"}
+         dgv.BeginEdit(True)
+         dgv.EditingControl.Text = strText
+         grv.FocusedColumn = frm.rx_alfdoc
+         If dgv.IsCurrentCellInEditMode Then dgv.CancelEdit() : dgv.EndEdit() : grv.FocusedColumn = frm.rx_residuo
+      Next
+      Assert.Contains("Residuo: il valore deve essere compreso tra 0 e 100", oApp.Messages)
+      Assert.Equal(12.5D, frm.ds.Tables("SALDI").Rows(0)!rx_residuo)
+      Assert.Equal("12,50", grv.GetFocusedRowCellDisplayText("rx_residuo"))
+   End Sub
+
    ''' <summary>No form with a toolbar is in the build yet: a form of the program's kind with the bar controls.</summary>
    Private Class FormConBarre
       Inherits FRM__CHIL

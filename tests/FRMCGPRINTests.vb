@@ -107,10 +107,8 @@ Public Class FRMCGPRINTests
       Assert.Equal(122D, CDec(frm.edTotAvere.Text))
       frm.tlbRipristina_ItemClick(frm.tlbRipristina, Nothing)
       Assert.False(frm.oClePrin.bOpen)
-      frm.Close()
 
       ' seconda fattura: protocollo 2, poi aperta dal protocollo
-      frm = ApriForm()
       Dim nNumreg2 As Integer = FatturaVendita(frm, 16)
       Assert.Equal(2, CInt(Righe(nNumreg2).Rows(0)!pn_numpro1))
       AlProssimo(Of FRMCGSPRO)(Sub(f)
@@ -169,10 +167,20 @@ Public Class FRMCGPRINTests
    <Fact>
    Public Sub RegistrazioneSenzaIva_QuadraturaEChiusuraASaldo()
       Dim frm As FRMCGPRIN = ApriForm()
+      Dim grv As NTSGridView = frm.grvContr
+      ' A row typed in the grid (the form proposes it on entering the grid or the new item row), then the next row.
+      Dim Digita = Sub(nConto As Integer, col As NTSGridColumn, dImporto As Decimal)
+                      grv.FocusedColumn = frm.pn_conto
+                      grv.SetFocusedValue(nConto)
+                      grv.FocusedColumn = col
+                      grv.SetFocusedValue(dImporto)
+                      grv.FocusedRowHandle = DevExpress.XtraGrid.GridControl.NewItemRowHandle
+                   End Sub
       Nuova(frm, 9999)
       Assert.False(frm.oClePrin.bRegistrazIva)
-      Riga(frm, 10100001, 50D, 0)
-      Riga(frm, 10200001, 0, 50D)
+      frm.grContr.Focus()
+      Digita(10100001, frm.pn_dare, 50D)
+      Digita(10200001, frm.pn_avere, 50D)
       Dim nNumreg As Integer = CInt(frm.edNumreg.Text)
       frm.tlbSalva_ItemClick(frm.tlbSalva, Nothing)
       Assert.False(frm.oClePrin.bNew, String.Join(" | ", oApp.Messages))
@@ -183,8 +191,9 @@ Public Class FRMCGPRINTests
 
       Nuova(frm, 9999)
       nNumreg = CInt(frm.edNumreg.Text)
-      Riga(frm, 10100001, 50D, 0)
-      Riga(frm, 10200001, 0, 40D)
+      frm.grContr.Focus()
+      Digita(10100001, frm.pn_dare, 50D)
+      Digita(10200001, frm.pn_avere, 40D)
       oApp.Messages.Clear()
       frm.tlbSalva_ItemClick(frm.tlbSalva, Nothing)
       Assert.True(frm.oClePrin.bNew)
@@ -192,11 +201,11 @@ Public Class FRMCGPRINTests
       Assert.Equal(0, Righe(nNumreg).Rows.Count)
       Assert.Equal(10D, CDec(frm.edDiff.Text))
 
-      frm.grContr.Focus()
-      Dim dr As DataRow = frm.grvContr.NTSGetCurrentDataRow()
-      Assert.Equal(0D, CDec(dr!pn_dare) + CDec(dr!pn_avere))
-      dr!pn_conto = 10200001
+      ' chiusura a saldo sulla riga proposta
+      grv.FocusedColumn = frm.pn_conto
+      grv.SetFocusedValue(10200001)
       frm.tlbChiudiSaldo_ItemClick(frm.tlbChiudiSaldo, Nothing)
+      Dim dr As DataRow = grv.NTSGetCurrentDataRow()
       Assert.Equal(10D, CDec(dr!pn_avere))
       Assert.Equal("A", dr!pn_darave.ToString)
       frm.tlbSalva_ItemClick(frm.tlbSalva, Nothing)
@@ -209,17 +218,17 @@ Public Class FRMCGPRINTests
       Dim frm As FRMCGPRIN = ApriForm()
       Nuova(frm, 1)
       Documento(frm, 20, 11000002, 122D)
-      Dim drv As DataRowView = CType(frm.dcIva.AddNew(), DataRowView)
-      drv("MI_CODIVA") = 22
-      drv("MI_IMPONIB") = 122D
-      drv.EndEdit()
       frm.grIva.Focus()
-      frm.grvIva.FocusedRowHandle = 0
+      frm.grvIva.FocusedColumn = frm.MI_CODIVA
+      frm.grvIva.SetFocusedValue(22)
       frm.grvIva.FocusedColumn = frm.MI_IMPONIB
+      frm.grvIva.SetFocusedValue(122D)
       frm.NTSLastControlFocussed = frm.grIva
       frm.cmdScorporo_Click(frm.cmdScorporo, EventArgs.Empty)
-      Assert.Equal(100D, CDec(drv.Row!mi_imponib))
-      Assert.Equal(22D, CDec(drv.Row!mi_importo))
+      Dim dr As DataRow = frm.grvIva.NTSGetCurrentDataRow()
+      Assert.Equal(100D, CDec(dr!mi_imponib))
+      Assert.Equal(22D, CDec(dr!mi_importo))
+      Assert.Equal(1, frm.dsPrin.Tables("MOVIVA").Rows.Count)
    End Sub
 
    <Fact>
