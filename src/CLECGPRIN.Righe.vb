@@ -356,8 +356,8 @@ Partial Public Class CLECGPRIN
             dr.Delete()
          Next
       Next
-      If dsCemo IsNot Nothing AndAlso dsCemo.Tables.Contains("MOVCESP") Then
-         For Each dr As DataRow In dsCemo.Tables("MOVCESP").Select("me_rigaregpn = " & nRiga)
+      If dsPrin.Tables.Contains("MOVCESP") Then
+         For Each dr As DataRow In dsPrin.Tables("MOVCESP").Select("me_rigaregpn = " & nRiga)
             dr.Delete()
          Next
       End If

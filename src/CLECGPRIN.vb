@@ -134,6 +134,7 @@ Partial Public Class CLECGPRIN
       RiempiCaucset(Nothing)
       bCa2 = (nModuliSup And 128) <> 0
       bModCI = (nModuli And 128) <> 0
+      bCespiti = (nModuli And 256) <> 0
       bGestStanziamenti = bModCI Or bCa2
       bGiroIvaIndAutom = False
       If NTSCDate(strDatreg) = dtMinima Then Return Fallito("Data di registrazione non valida")

@@ -39,8 +39,13 @@ Public Module NTSZOOM
                  "WHERE codditt = @p0 ORDER BY tb_codvalu", oParam, "", "", strDitta)
          Case 88, 248, 292
             Throw New NotImplementedException("Zoom tabella " & nTable & ": ritenute d'acconto (passo 6)")
-         Case 72, 299, 309
-            Throw New NotImplementedException("Zoom tabella " & nTable & ": cespiti e beni usati (passo 7)")
+         Case 72
+            Zoom("Causali movimenti cespiti", "SELECT tb_codcamc AS Causale, tb_descamc AS Descrizione, tb_tipmov AS [Tipo mov.] FROM TABCAMC " &
+                 "WHERE codditt = @p0 ORDER BY tb_codcamc", oParam, "", "", strDitta)
+         Case 299
+            Zoom("Beni usati", "SELECT tb_codusat AS Codice, tb_desusat AS Descrizione FROM TABUSAT WHERE codditt = @p0 ORDER BY tb_codusat", oParam, "", "", strDitta)
+         Case 309
+            Zoom("Cespiti", "SELECT ac_codcesp AS Cespite, ac_descr AS Descrizione FROM ANACESP WHERE codditt = @p0 ORDER BY ac_codcesp", oParam, "", "", strDitta)
          Case Else
             Throw New ArgumentException("Zoom: tabella " & nTable & " non gestita")
       End Select
