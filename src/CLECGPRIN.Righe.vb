@@ -23,7 +23,10 @@ Partial Public Class CLECGPRIN
       "PNNOTE|codditt:S py_datreg:T py_numreg:I py_note_1:S py_note_2:S py_note_3:S py_note_4:S py_note_5:S py_note_6:S py_note_7:S py_note_8:S",
       "RITENUT|rt_datreg:T rt_numreg:I rt_rigareg:I rt_conto:I rt_progr:I rt_7tipo:I rt_codtpco:I xx_codtpco:S rt_annpar:I rt_alfpar:S=_ rt_numpar:I " &
          "rt_datdoc:T rt_alfdoc:S=_ rt_numdoc:I rt_7annoc:I rt_7cdtri:S xx_7cdtri:S rt_percomp:D rt_perrite:D rt_7totfat:D rt_iva:D rt_nonsogg:D " &
-         "rt_compens:D xx_nettoimp:D rt_ritenut:D rt_altriprev:D rt_totdoc:D rt_avvparc:S=N rt_ricfatt:S=N",
+         "rt_compens:D xx_nettoimp:D rt_ritenut:D rt_altriprev:D rt_totdoc:D rt_avvparc:S=N rt_ricfatt:S=N rt_prpercomp:D rt_7alicom:D " &
+         "rt_prperritedit:D rt_prperriteper:D rt_nonsoggiva:D rt_prritenutdit:D rt_prritenutper:D rt_7noncon:D rt_7quopro:D rt_7numnot:I " &
+         "rt_7alfnot:S=_ rt_7datnot:T rt_7ritsos:D rt_7impenp:D rt_7altsom:D rt_7regtra:D rt_7regsos:D rt_7impopr:D rt_7ritpre:D rt_7iniatt:T " &
+         "rt_7finatt:T rt_7imppre:D rt_7alipre:D rt_7codass:I",
       "PAGCOMP|rtp_datreg:T rtp_numreg:I rtp_rigareg:I rtp_progr:I rtp_datpag:T rtp_impritenut:D rtp_imppag:D rtp_prritendit:D rtp_prritenper:D rtp_7annoc:I",
       "PRFATT|rx_datreg:T rx_numreg:I rx_rigareg:I rx_conto:I rx_datdoc:T rx_alfdoc:S=_ rx_numdoc:I rx_totdoc:D rx_iva:D rx_netto:D rx_nonsogg:D " &
          "rx_compens:D rx_ritenut:D xx_imponrit:D rx_perrite:D rx_percomp:D rx_7annoc:I rx_codrtac:I xx_codrtac:S",

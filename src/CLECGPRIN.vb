@@ -353,9 +353,10 @@ Partial Public Class CLECGPRIN
 
    Private Function TestCollegati(ByVal strTipoAgg As String) As Boolean
       Dim bOk As Boolean = True
-      TestPresalvaScadenze(strTipoAgg, bOk)
-      If bOk Then TestPresalvaRitenute(strTipoAgg, bOk)
+      TestPresalvaRitenute(strTipoAgg, bOk)
       If bOk Then TestPresalvaCespiti(strTipoAgg, bOk)
+      ' Last: computing the due dates (CALC_SCAD) may have the form save the registration.
+      If bOk Then TestPresalvaScadenze(strTipoAgg, bOk)
       Return bOk
    End Function
 

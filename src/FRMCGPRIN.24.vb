@@ -93,6 +93,7 @@ Partial Public Class FRMCGPRIN
                 edCodCcos.Text = "0"
                 ' The match-up year is the year part of the registration date.
                 edAnnpar.Text = CLN__STD.NTSCDate(edDatreg.Text).Year.ToString
+                oClePrin.edAnnpar_Validated(CLN__STD.NTSCInt(edAnnpar.Text))
                 lbDesatti.Text = ""
                 edTotdoc.Text = "0"
                 edTotdocv.Text = "0"
@@ -317,7 +318,7 @@ Partial Public Class FRMCGPRIN
 
             ' The match-up series follows the document series only while there are no body rows
             ' and no due dates.
-            If edAlfdoc.Text <> edAlfpar.Text And dsPrin.Tables("PRINOT").Select("pn_riga > 0").Length = 0 And dsPrin.Tables("SCADEN").Rows.Count = 0 Then edAlfpar.Text = edAlfdoc.Text
+            If edAlfdoc.Text <> edAlfpar.Text And dsPrin.Tables("PRINOT").Select("pn_riga > 0").Length = 0 And dsPrin.Tables("SCADEN").Rows.Count = 0 Then edAlfpar.Text = edAlfdoc.Text : oClePrin.edAlfapar_Validated(edAlfpar.Text)
 
             ' Row descriptions are rewritten only when the series differs from the value it had on
             ' entry to the field.
@@ -361,7 +362,7 @@ Partial Public Class FRMCGPRIN
 
             ' The match-up number follows the document number only while there are no body rows
             ' and no due dates.
-            If CLN__STD.NTSCInt(edNumdoc.Text) <> CLN__STD.NTSCInt(edNumpar.Text) And dsPrin.Tables("PRINOT").Select("pn_riga > 0").Length = 0 And dsPrin.Tables("SCADEN").Rows.Count = 0 Then edNumpar.Text = edNumdoc.Text
+            If CLN__STD.NTSCInt(edNumdoc.Text) <> CLN__STD.NTSCInt(edNumpar.Text) And dsPrin.Tables("PRINOT").Select("pn_riga > 0").Length = 0 And dsPrin.Tables("SCADEN").Rows.Count = 0 Then edNumpar.Text = edNumdoc.Text : oClePrin.edNumpar_Validated(CLN__STD.NTSCInt(edNumpar.Text))
 
             If edNumdoc.Text <> CLN__STD.NTSCStr(edNumdoc.OldEditValue) Then
                 CorreggiDescrGr()

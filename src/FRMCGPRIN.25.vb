@@ -43,6 +43,7 @@ Partial Public Class FRMCGPRIN
             ' converts to an early year leaves edAnnpar unchanged.
             If d.Year > 2000 Then
               edAnnpar.Text = CLN__STD.NTSCDate(edDatdoc.Text).Year.ToString
+              oClePrin.edAnnpar_Validated(CLN__STD.NTSCInt(edAnnpar.Text))
             End If
           End If
         End If

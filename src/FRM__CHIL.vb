@@ -55,8 +55,9 @@ Public Class FRM__CHIL
 
    Protected Overrides Sub OnLoad(ByVal e As EventArgs)
       MyBase.OnLoad(e)
-      ' The button of a zoomable editor asks the form for its zoom, as F5 does.
+      ' The button of a zoomable editor asks the form for its zoom, as F5 does; a field entered becomes the last one focused.
       For Each ctrl As Control In NTSAllControls(Me)
+         If NTSIsField(ctrl) Then AddHandler ctrl.Enter, AddressOf NTSControlEnter
          If TypeOf ctrl Is DevExpress.XtraEditors.ButtonEdit AndAlso ctrl.GetType.GetProperty("NTSZoomTable") IsNot Nothing Then
             AddHandler CType(ctrl, DevExpress.XtraEditors.ButtonEdit).ButtonClick, AddressOf NTSEditorButtonClick
          End If
@@ -116,14 +117,9 @@ Public Class FRM__CHIL
       Return MyBase.ValidateChildren()
    End Function
 
-   Protected Overrides Sub OnControlAdded(ByVal e As ControlEventArgs)
-      MyBase.OnControlAdded(e)
-      AddHandler e.Control.Enter, AddressOf NTSControlEnter
-   End Sub
-
+   ''' <summary>The last field (editor or grid) that had the focus: a button clicked afterwards leaves it.</summary>
    Private Sub NTSControlEnter(ByVal sender As Object, ByVal e As EventArgs)
-      Dim ctrl As Control = NTSFindControlFocused(Me)
-      If ctrl IsNot Nothing Then NTSLastControlFocussed = ctrl
+      NTSLastControlFocussed = CType(sender, Control)
    End Sub
 
    ''' <summary>Enter stops moving the focus to the next field on this form.</summary>

@@ -37,8 +37,15 @@ Public Module NTSZOOM
          Case 301
             Zoom("Valute", "SELECT tb_codvalu AS Codice, tb_desvalu AS Descrizione, tb_sigla AS Sigla, tb_ndec AS Decimali FROM TABVALU " &
                  "WHERE codditt = @p0 ORDER BY tb_codvalu", oParam, "", "", strDitta)
-         Case 88, 248, 292
-            Throw New NotImplementedException("Zoom tabella " & nTable & ": ritenute d'acconto (passo 6)")
+         Case 88
+            Zoom("Causali ritenute", "SELECT tb_codtpco AS Codice, tb_destpco AS Descrizione, tb_anno AS [Dal anno], tb_7cdtri AS Tributo, " &
+                 "tb_perrite AS [% ritenuta], tb_percomp AS [% imponibile] FROM TABCAUS WHERE codditt = @p0 ORDER BY tb_codtpco", oParam,
+                 If(oParam.nAnno <> 0, "[Dal anno] <= " & oParam.nAnno, ""), "Valide nel " & oParam.nAnno, strDitta)
+         Case 248
+            Zoom("Tipi assoggettamento", "SELECT tb_codrtac AS Codice, tb_desrtac AS Descrizione, tb_perrite AS [% ritenuta], tb_percomp AS [% imponibile] " &
+                 "FROM TABRTAC WHERE codditt = @p0 ORDER BY tb_codrtac", oParam, "", "", strDitta)
+         Case 292
+            Zoom("Codici tributo", "SELECT tb_codctri AS Codice, tb_desctri AS Descrizione FROM TABCTRI WHERE codditt = @p0 ORDER BY tb_codctri", oParam, "", "", strDitta)
          Case 72
             Zoom("Causali movimenti cespiti", "SELECT tb_codcamc AS Causale, tb_descamc AS Descrizione, tb_tipmov AS [Tipo mov.] FROM TABCAMC " &
                  "WHERE codditt = @p0 ORDER BY tb_codcamc", oParam, "", "", strDitta)
@@ -68,10 +75,15 @@ Public Module NTSZOOM
                  oParam, "", "", strDitta)
          Case "ZOOMDICHINT"
             ZoomDichint(strDitta, oParam)
-         Case "ZOOMPARTITARI", "ZOOMDISTINTE"
-            Throw New NotImplementedException(strZoomName & ": partite e distinte (passo 5)")
+         Case "ZOOMPARTITARI"
+            ZoomPartitari(strDitta, oParam)
+         Case "ZOOMDISTINTE"
+            Zoom("Distinte", "SELECT sc_numdist AS Numero, sc_anndist AS Anno, sc_tippaga AS [Tipo pag.], sc_codbanc AS Banca, COUNT(*) AS Scadenze, ROUND(SUM(sc_importo), 2) AS Importo, " &
+                 "date(MIN(sc_datsca)) AS [Prima scad.], date(MAX(sc_datsca)) AS [Ultima scad.] FROM SCADEN WHERE codditt = @p0 AND sc_numdist <> 0 AND (@p1 = 0 OR sc_tippaga = @p1) " &
+                 "AND (@p2 = 0 OR sc_anndist = @p2) GROUP BY sc_anndist, sc_numdist, sc_tippaga, sc_codbanc ORDER BY sc_anndist DESC, sc_numdist DESC",
+                 oParam, "", "", strDitta, NTSCInt(oParam.strTipo), oParam.nEscomp)
          Case "ZOOMTABCAUS"
-            Throw New NotImplementedException(strZoomName & ": causali ritenute (passo 6)")
+            ZoomTabe(88, strDitta, oParam)
          Case Else
             Throw New ArgumentException("Zoom " & strZoomName & " non gestito")
       End Select
@@ -109,6 +121,26 @@ Public Module NTSZOOM
          strDescr &= If(strDescr = "", "Solo", ",") & " mastro " & oParam.nMastro
       End If
       Zoom("Conti", SQL_CONTI, oParam, strFiltro, strDescr, strDitta, "")
+   End Sub
+
+   ''' <summary>
+   ''' Open items (balance not zero) of an account up to the exercise (integrative movements only for an integrative entry),
+   ''' or its accruals (open items with a competence period); the one picked comes back in oParam: year, series, number,
+   ''' residual (+ debit, - credit) in the company's currency and in currency, currency and rate.
+   ''' </summary>
+   Private Sub ZoomPartitari(ByVal strDitta As String, ByVal oParam As CLE__PATB)
+      Dim dr As DataRow = Zoom(If(oParam.bStanziamenti, "Stanziamenti", "Partite aperte"),
+         "SELECT p.pn_numpar AS Numero, p.pn_annpar AS Anno, p.pn_alfpar AS Serie, ROUND(SUM(p.pn_dare - p.pn_avere), 2) AS Residuo, " &
+         "ROUND(SUM(p.pn_dareval - p.pn_avereval), 2) AS [Residuo val.], MAX(p.pn_codvalu) AS Valuta, MAX(p.pn_cambio) AS Cambio, MAX(p.pn_numdoc) AS Documento, " &
+         "date(MAX(p.pn_datdoc)) AS [Data doc.], (SELECT COUNT(*) FROM SCADEN s WHERE s.codditt = p.codditt AND s.sc_conto = p.pn_conto AND s.sc_annpar = p.pn_annpar " &
+         "AND s.sc_alfpar = p.pn_alfpar AND s.sc_numpar = p.pn_numpar AND s.sc_flsaldato = 'N') AS [Scad. aperte] FROM PRINOT p WHERE p.codditt = @p0 AND p.pn_conto = @p1 " &
+         "AND (@p2 = 0 OR p.pn_escomp <= @p2) AND (@p3 = 'S' OR p.pn_integr <> 'S') GROUP BY p.pn_annpar, p.pn_alfpar, p.pn_numpar " &
+         "HAVING ROUND(SUM(p.pn_dare - p.pn_avere), 2) <> 0 AND (@p4 = 0 OR MAX(p.pn_datini) IS NOT NULL) ORDER BY p.pn_annpar, p.pn_alfpar, p.pn_numpar",
+         oParam, "", "", strDitta, oParam.lContoCF, oParam.nEscomp, NTSCStr(oParam.strIntegr), If(oParam.bStanziamenti, 1, 0))
+      If dr Is Nothing Then Return
+      oParam.lNumpar = NTSCInt(dr!Numero) : oParam.nAnnpar = NTSCInt(dr!Anno) : oParam.strAlfpar = NTSCStr(dr!Serie)
+      oParam.dImporto = NTSCDec(dr!Residuo) : oParam.dImportoval = NTSCDec(dr("Residuo val.")) : oParam.nValuta = NTSCInt(dr!Valuta) : oParam.dCambio = NTSCDec(dr!Cambio)
+      oParam.strDescr = ""
    End Sub
 
    ''' <summary>Declarations of intent of the account valid at the registration date (the caller's list when it hands one).</summary>

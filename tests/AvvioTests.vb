@@ -4,10 +4,11 @@ Public Class AvvioTests
 
    <Fact>
    Public Sub WithoutLicenceTheJournalEntrySaysWhyAndCloses()
+      Dim nAperte As Integer = Application.OpenForms.OfType(Of FRMCGPRIN)().Count
       Dim oMenuSenzaLicenza As New CLE__MENU(oApp)
       oMenuSenzaLicenza.RunChild("SytaVan", "FRMCGPRIN", "Gestione prima nota", "DEMO", "", "BNCGPRIN", New CLE__CLDP, "", False, True)
       Application.DoEvents()
       Assert.Contains(oApp.Messages, Function(s) s.Contains("non abilitato"))
-      Assert.Empty(Application.OpenForms.OfType(Of FRMCGPRIN)().Where(Function(f) f.Visible))
+      Assert.Equal(nAperte, Application.OpenForms.OfType(Of FRMCGPRIN)().Count)
    End Sub
 End Class

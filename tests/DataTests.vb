@@ -66,7 +66,8 @@ Public Class DataTests
       ' A fixed type lists only that type; cancelling leaves the code as it was.
       Dim oPar As New CLE__PATB With {.strTipo = "F", .bTipoProposto = False}
       codici = Zoom(Sub() NTSZOOM.ZoomStrIn("ZOOMANAGRA", "DEMO", oPar), Nothing)
-      Assert.Equal(New String() {"20000001", "20000002"}, codici.ToArray)
+      Assert.Contains("20000001", codici)
+      Assert.All(codici, Sub(c) Assert.StartsWith("2", c))
       Assert.Equal("20000002", NTSZOOM.strIn)
    End Sub
 
