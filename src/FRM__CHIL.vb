@@ -300,7 +300,13 @@ Public Class FRM__CHIL
 
    ''' <summary>Validates the field that had the focus last (its Validating/Validated handlers run).</summary>
    Public Sub ValidaLastControl()
-      Validate()
+      Dim ctrl As Control = NTSFindControlFocused(Me)
+      If ctrl Is Nothing OrElse Not ctrl.Visible OrElse Not ctrl.CausesValidation Then Return
+      ' Mono's ContainerControl.Validate does nothing: the field's own Validating and Validated run here.
+      Dim e As New CancelEventArgs
+      Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+      GetType(Control).GetMethod("OnValidating", flags).Invoke(ctrl, New Object() {e})
+      If Not e.Cancel Then GetType(Control).GetMethod("OnValidated", flags).Invoke(ctrl, New Object() {EventArgs.Empty})
    End Sub
 
    Public Sub NTSFormClearDataBinding(ByVal frm As Form)
