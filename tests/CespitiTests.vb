@@ -22,11 +22,6 @@ Public Class CespitiTests
       Return frm
    End Function
 
-   Private Shared Sub Valida(ByVal ed As Control, ByVal strText As String, ByVal handler As Action(Of Object, EventArgs))
-      ed.Text = strText
-      handler(ed, EventArgs.Empty)
-   End Sub
-
    ''' <summary>A VAT row and a journal row (the next step of the causale) entered in the grids' tables.</summary>
    Private Shared Function Righe(ByVal frm As FRMCGPRIN, ByVal nCodiva As Integer, ByVal dImporto As Decimal) As DataRow
       Dim drIva As DataRow = frm.dsPrin.Tables("MOVIVA").NewRow

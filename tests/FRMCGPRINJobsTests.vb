@@ -13,16 +13,6 @@ Public Class FRMCGPRINJobsTests
       Return frm
    End Function
 
-   Private Shared Sub Valida(ByVal ed As Control, ByVal strText As String, ByVal handler As Action(Of Object, EventArgs))
-      ed.Text = strText
-      handler(ed, EventArgs.Empty)
-   End Sub
-
-   Private Shared Sub Nuova(ByVal frm As FRMCGPRIN, ByVal nCausale As Integer)
-      frm.tlbNuovo_ItemClick(frm.tlbNuovo, Nothing)
-      Valida(frm.edCausale, nCausale.ToString, AddressOf frm.edCausale_Validated)
-   End Sub
-
    ''' <summary>Types account (0 = the one the causale proposes) and amount on the focused journal row, then goes to the grid's new row.</summary>
    Private Shared Function Digita(ByVal frm As FRMCGPRIN, ByVal nConto As Integer, ByVal col As NTSGridColumn, ByVal dImporto As Decimal) As DataRow
       Dim grv As NTSGridView = frm.grvContr

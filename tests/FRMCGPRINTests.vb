@@ -11,17 +11,6 @@ Public Class FRMCGPRINTests
       Return frm
    End Function
 
-   Private Shared Sub Valida(ByVal ed As Control, ByVal strText As String, ByVal handler As Action(Of Object, EventArgs))
-      ed.Text = strText
-      handler(ed, EventArgs.Empty)
-   End Sub
-
-   Private Shared Sub Nuova(ByVal frm As FRMCGPRIN, ByVal nCausale As Integer)
-      frm.tlbNuovo_ItemClick(frm.tlbNuovo, Nothing)
-      Assert.True(frm.oClePrin.bNew)
-      Valida(frm.edCausale, nCausale.ToString, AddressOf frm.edCausale_Validated)
-   End Sub
-
    ''' <summary>Header of a VAT document: number, date, account, total.</summary>
    Private Shared Sub Documento(ByVal frm As FRMCGPRIN, ByVal nNumdoc As Integer, ByVal nConto As Integer, ByVal dTotale As Decimal)
       Valida(frm.edNumdoc, nNumdoc.ToString, AddressOf frm.edNumdoc_Validated)

@@ -32,16 +32,6 @@ Public Class RitenuteTests
       Return frm
    End Function
 
-   Private Shared Sub Valida(ByVal ed As Control, ByVal strText As String, ByVal handler As Action(Of Object, EventArgs))
-      ed.Text = strText
-      handler(ed, EventArgs.Empty)
-   End Sub
-
-   Private Shared Sub Nuova(ByVal frm As FRMCGPRIN, ByVal nCausale As Integer)
-      frm.tlbNuovo_ItemClick(frm.tlbNuovo, Nothing)
-      Valida(frm.edCausale, nCausale.ToString, AddressOf frm.edCausale_Validated)
-   End Sub
-
    ''' <summary>A VAT document of taxable amount dImponib at 22%: header, VAT row, then the VAT grid is left (where the dialogs of the area open).</summary>
    Private Shared Sub Fattura(ByVal frm As FRMCGPRIN, ByVal nCausale As Integer, ByVal nConto As Integer, ByVal dImponib As Decimal)
       Nuova(frm, nCausale)

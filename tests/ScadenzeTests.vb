@@ -15,16 +15,6 @@ Public Class ScadenzeTests
       Return frm
    End Function
 
-   Private Shared Sub Valida(ByVal ed As Control, ByVal strText As String, ByVal handler As Action(Of Object, EventArgs))
-      ed.Text = strText
-      handler(ed, EventArgs.Empty)
-   End Sub
-
-   Private Shared Sub Nuova(ByVal frm As FRMCGPRIN, ByVal nCausale As Integer)
-      frm.tlbNuovo_ItemClick(frm.tlbNuovo, Nothing)
-      Valida(frm.edCausale, nCausale.ToString, AddressOf frm.edCausale_Validated)
-   End Sub
-
    ''' <summary>A journal row as the grid adds it (causale sequence), with account and amounts; the grid is focused on it.</summary>
    Private Shared Function Riga(ByVal frm As FRMCGPRIN, ByVal nConto As Integer, ByVal dDare As Decimal, ByVal dAvere As Decimal) As DataRow
       Dim dt As DataTable = frm.dsPrin.Tables("PRINOT")

@@ -99,6 +99,19 @@ Public MustInherit Class TestBase
       tmr.Start()
    End Sub
 
+   ''' <summary>A header field typed and left: its text, then the form's Validated handler.</summary>
+   Protected Shared Sub Valida(ByVal ed As Control, ByVal strText As String, ByVal handler As Action(Of Object, EventArgs))
+      ed.Text = strText
+      handler(ed, EventArgs.Empty)
+   End Sub
+
+   ''' <summary>A new journal entry (toolbar Nuovo) with its causale.</summary>
+   Protected Shared Sub Nuova(ByVal frm As FRMCGPRIN, ByVal nCausale As Integer)
+      frm.tlbNuovo_ItemClick(frm.tlbNuovo, Nothing)
+      Assert.True(frm.oClePrin.bNew)
+      Valida(frm.edCausale, nCausale.ToString, AddressOf frm.edCausale_Validated)
+   End Sub
+
    Public Sub Dispose() Implements IDisposable.Dispose
       For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
          frm.Close()
