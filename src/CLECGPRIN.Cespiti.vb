@@ -320,12 +320,12 @@ Partial Public Class CLECGPRIN
       Next
    End Sub
 
-   ''' <summary>Number each grid row gets in Salva: the rows it generates on a VAT registration first, then the grid rows with an account or an amount.</summary>
+   ''' <summary>Number each grid row gets in Salva: the rows it generates on a VAT registration first, then the grid rows with an amount.</summary>
    Private Function RigheSalvate() As Dictionary(Of Integer, Integer)
       Dim oRighe As New Dictionary(Of Integer, Integer)
       Dim n As Integer = CostruisciRighe(True).Rows.Count
       For Each dr As DataRow In RigheReali()
-         If NTSCInt(dr!pn_conto) = 0 And NTSCDec(dr!pn_dare) = 0 And NTSCDec(dr!pn_avere) = 0 Then Continue For
+         If SenzaImporti(dr) Then Continue For
          n += 1
          oRighe(NTSCInt(dr!pn_riga)) = n
       Next

@@ -80,7 +80,7 @@ Partial Public Class CLECGPRIN
    Protected Function MaxRiga() As Integer
       Dim n As Integer = 0
       For Each dr As DataRow In dsPrin.Tables("PRINOT").Rows
-         If dr.RowState <> DataRowState.Deleted Then n = Math.Max(n, NTSCInt(dr!pn_riga))
+         If dr.RowState <> DataRowState.Deleted AndAlso dr.RowState <> DataRowState.Detached Then n = Math.Max(n, NTSCInt(dr!pn_riga))
       Next
       Return n
    End Function
@@ -226,7 +226,9 @@ Partial Public Class CLECGPRIN
       If dt.Rows.Count = 0 Then dt.Rows.Add(dt.NewRow)
       Dim dr As DataRow = dt.Rows(0)
       dr!pn_riga = 1
-      dr!pn_csriga = NTSCInt(dsPrin.Tables("CAUCSET").Rows(nCsrigaCF)!cs_riga)
+      Dim drCs As DataRow = dsPrin.Tables("CAUCSET").Rows(nCsrigaCF)
+      dr!pn_csriga = NTSCInt(drCs!cs_riga)
+      dr!pn_tipmovr = NTSCInt(drCs!cs_tipmovr) : dr!pn_tipmovc = NTSCStr(drCs!cs_tipmovc)
       dr!pn_conto = lContoCF : dr!xx_conto = strContoCF
       If dttTabcauc.Rows.Count > 0 Then dr!pn_causale = NTSCInt(dttTabcauc.Rows(0)!tb_codcauc) : dr!pn_descauc = NTSCStr(dttTabcauc.Rows(0)!tb_descauc)
       dr!pn_alfdoc = strAlfDoc : dr!pn_numdoc = lNumdoc : dr!pn_datdoc = DataONull(strDatdoc) : dr!pn_descr = strDescr

@@ -456,7 +456,7 @@ Partial Public Class CLECGPRIN
       Dim oRighe As New Dictionary(Of Integer, Integer)
       Dim nSalvata As Integer = If(strTipoAgg = "D", 0, CostruisciRighe(True).Rows.Count)
       For Each dr As DataRow In RigheReali()
-         If NTSCInt(dr!pn_conto) = 0 And NTSCDec(dr!pn_dare) = 0 And NTSCDec(dr!pn_avere) = 0 Then Continue For
+         If SenzaImporti(dr) Then Continue For
          nSalvata += 1
          oRighe(NTSCInt(dr!pn_riga)) = nSalvata
       Next

@@ -122,10 +122,10 @@ Partial Public Class CLECGPRIN
 #Region "Apertura"
    ''' <summary>
    ''' Opens registration nNumreg of strDatreg (or of exercise nEscomp) or, with bNuovo, reserves the next number of
-   ''' the exercise and starts an empty one. Builds the tables of dsPrin; bGiroIvaIndAutom tells whether the stored
+   ''' the exercise and starts an empty one; strDatreg becomes the registration's date. Builds the tables of dsPrin; bGiroIvaIndAutom tells whether the stored
    ''' registration holds an automatic transfer of non-deductible VAT.
    ''' </summary>
-   Public Function Apri(ByVal strDatreg As String, ByRef nNumreg As Integer, ByVal bNuovo As Boolean, ByVal nModuli As Integer,
+   Public Function Apri(ByRef strDatreg As String, ByRef nNumreg As Integer, ByVal bNuovo As Boolean, ByVal nModuli As Integer,
                         ByVal nModuliExt As Integer, ByVal strEscomp As String, ByRef dsPrin As DataSet, ByRef bGiroIvaIndAutom As Boolean,
                         ByRef nEscomp As Integer, ByVal nModuliSup As Integer) As Boolean
       Me.dsPrin = dsPrin
@@ -216,6 +216,7 @@ Partial Public Class CLECGPRIN
       bOpen = Not bNuovo
       gnCrighe = MaxRiga()
       strDatregOrig = Me.strDatreg
+      strDatreg = Me.strDatreg
       dsPrin.AcceptChanges()
       PrinIsChanged = False
       Return True
@@ -383,6 +384,11 @@ Partial Public Class CLECGPRIN
       Return dsPrin.Tables("PRINOT").Select("pn_riga > 0")
    End Function
 
+   ''' <summary>A grid row with no debit, credit or currency amount: not a journal row, it is not saved.</summary>
+   Protected Shared Function SenzaImporti(ByVal dr As DataRow) As Boolean
+      Return NTSCDec(dr!pn_dare) = 0 And NTSCDec(dr!pn_avere) = 0 And NTSCDec(dr!pn_dareval) = 0 And NTSCDec(dr!pn_avereval) = 0
+   End Function
+
    ''' <summary>
    ''' The rows the registration posts: on a VAT registration the customer/supplier row from the header, the VAT
    ''' account rows (register 2 too with automatic double posting) and the automatic transfer of non-deductible VAT
@@ -413,7 +419,7 @@ Partial Public Class CLECGPRIN
       End If
       If Not bSoloIva Then
          For Each dr As DataRow In RigheReali()
-            If NTSCInt(dr!pn_conto) = 0 And NTSCDec(dr!pn_dare) = 0 And NTSCDec(dr!pn_avere) = 0 Then Continue For
+            If SenzaImporti(dr) Then Continue For
             dt.ImportRow(dr)
          Next
       End If

@@ -1,0 +1,123 @@
+Imports SytaVan.Stubs
+
+''' <summary>Journal entries through FRMCGPRIN: rows without amounts, advances, the opened entry's date, recent codes of a customer/supplier, movement types, the payment-file log.</summary>
+Public Class PrimaNotaTests
+   Inherits TestBase
+
+   Private Const DATREG As String = "10/03/2026"
+
+   Private Function ApriForm() As FRMCGPRIN
+      oMenu.Moduli = 1 Or 1048576 : oMenu.ModuliExt = 1024
+      Dim frm As FRMCGPRIN = Apri(Of FRMCGPRIN)()
+      frm.edDatreg.Text = DATREG
+      Return frm
+   End Function
+
+   ''' <summary>Account (0 = the proposed one) and amount typed on the focused journal row, then Enter to the grid's new row.</summary>
+   Private Shared Sub Digita(ByVal frm As FRMCGPRIN, ByVal nConto As Integer, ByVal col As NTSGridColumn, ByVal dImporto As Decimal)
+      frm.grContr.Focus()
+      frm.grvContr.FocusedColumn = frm.pn_conto
+      If nConto <> 0 Then frm.grvContr.SetFocusedValue(nConto)
+      frm.grvContr.FocusedColumn = col
+      frm.grvContr.SetFocusedValue(dImporto)
+      frm.grvContr.FocusedRowHandle = DevExpress.XtraGrid.GridControl.NewItemRowHandle
+   End Sub
+
+   ''' <summary>A VAT document typed in the header and the VAT grid (code 22 on dImponib); returns its number.</summary>
+   Private Shared Function Fattura(ByVal frm As FRMCGPRIN, ByVal nCausale As Integer, ByVal nConto As Integer, ByVal dImponib As Decimal) As Integer
+      Nuova(frm, nCausale)
+      Valida(frm.edNumdoc, "7", AddressOf frm.edNumdoc_Validated)
+      Valida(frm.edDatdoc, DATREG, AddressOf frm.edDatdoc_Validated)
+      Valida(frm.edConto, nConto.ToString, AddressOf frm.edConto_Validated)
+      Valida(frm.edTotdoc, (dImponib * 1.22D).ToString, AddressOf frm.edTotdoc_Validated)
+      frm.grIva.Focus()
+      frm.grvIva.FocusedColumn = frm.MI_CODIVA
+      frm.grvIva.SetFocusedValue(22)
+      frm.grvIva.FocusedColumn = frm.MI_IMPONIB
+      frm.grvIva.SetFocusedValue(dImponib)
+      Return CInt(frm.edNumreg.Text)
+   End Function
+
+   Private Function Righe(ByVal nNumreg As Integer) As DataTable
+      Return oApp.DbQuery("SELECT * FROM PRINOT WHERE codditt = 'DEMO' AND pn_numreg = @p0 ORDER BY pn_riga", nNumreg)
+   End Function
+
+   ''' <summary>Stored rows of registration nNumreg of dtDat: account, side, amount, open item.</summary>
+   Private Sub Registra(ByVal dtDat As String, ByVal nNumreg As Integer, ByVal nCausale As Integer, ByVal ParamArray oRighe() As Object)
+      For i As Integer = 0 To oRighe.Length - 1 Step 4
+         Dim dImp As Decimal = CDec(oRighe(i + 2))
+         oApp.DbExec("INSERT INTO PRINOT (codditt, pn_datreg, pn_numreg, pn_riga, pn_escomp, pn_causale, pn_conto, pn_darave, pn_dare, pn_avere, pn_importo, pn_annpar, pn_numpar, pn_partite) " &
+                     "VALUES ('DEMO', @p0, @p1, @p2, 2026, @p3, @p4, @p5, @p6, @p7, @p8, 2026, @p9, 'S')", CDate(dtDat), nNumreg, i \ 4 + 1, nCausale, oRighe(i),
+                     oRighe(i + 1), If(CStr(oRighe(i + 1)) = "D", dImp, 0D), If(CStr(oRighe(i + 1)) = "D", 0D, dImp), If(CStr(oRighe(i + 1)) = "D", dImp, -dImp), oRighe(i + 3))
+      Next
+   End Sub
+
+   ''' <summary>Runs azione and picks strCodice in the lookup window that opens; returns the codes it listed.</summary>
+   Private Function Zoom(ByVal strCodice As String, ByVal azione As Action) As List(Of String)
+      Dim lCodici As List(Of String) = Nothing
+      AlProssimo(Of FRMZOOM)(Sub(f)
+                                lCodici = f.grZoom.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value.ToString).ToList
+                                f.Seleziona(strCodice)
+                                f.cmdOk.PerformClick()
+                             End Sub)
+      azione()
+      Assert.NotNull(lCodici)
+      Return lCodici
+   End Function
+
+   <Fact>
+   Public Sub RigheSenzaImporto_NonSalvate_RegistrazioneSenzaRigheRifiutata()
+      Dim frm As FRMCGPRIN = ApriForm()
+      Dim nNumreg As Integer = Fattura(frm, 1, 11000002, 200D)
+      Digita(frm, 0, frm.pn_avere, 200D)
+      frm.tlbSalva_ItemClick(frm.tlbSalva, Nothing)
+      Assert.Equal({11000002, 24000001, 40000001}, Righe(nNumreg).Rows.Cast(Of DataRow).Select(Function(r) CInt(r!pn_conto)))
+      Nuova(frm, 40)
+      frm.grContr.Focus()
+      frm.tlbSalva_ItemClick(frm.tlbSalva, Nothing)
+      Assert.Contains("La registrazione non contiene righe", oApp.Messages)
+      Assert.True(frm.oClePrin.bNew)
+   End Sub
+
+   <Fact>
+   Public Sub CompensaAcconti_DallaRigaVuota_SenzaErrori()
+      Registra("01/02/2026", 900, 2, 11000001, "A", 61D, 87, 40000001, "D", 61D, 0)
+      Registra("02/02/2026", 901, 9999, 11000001, "A", 100D, 88, 10200001, "D", 100D, 0)
+      Dim frm As FRMCGPRIN = ApriForm()
+      Fattura(frm, 1, 11000001, 200D)
+      Digita(frm, 0, frm.pn_avere, 200D)
+      AlProssimo(Of FRMCGHLSC)(Sub(f)
+                                  Assert.Equal(2, f.dtScad.Rows.Count)
+                                  For Each dr As DataRow In f.dtScad.Rows
+                                     dr!sc_flsaldato = "S"
+                                  Next
+                                  f.Conferma()
+                               End Sub)
+      frm.tlbCompensaAcconti_ItemClick(frm.tlbCompensaAcconti, Nothing)
+      Assert.Empty(oApp.Messages)
+      Assert.Equal(161D, frm.dsPrin.Tables("PRINOT").Select("pn_riga > 0 AND pn_conto = 11000001 AND pn_numpar <> 7").Sum(Function(r) CDec(r!pn_dare)))
+   End Sub
+
+   <Fact>
+   Public Sub Apri_LaTestataMostraLaDataDellaRegistrazione()
+      Registra("10/06/2026", 3, 40, 10200001, "D", 50D, 0, 10100001, "A", 50D, 0)
+      Dim frm As FRMCGPRIN = ApriForm()
+      frm.edDatreg.Text = "20/06/2026"
+      frm.edNumreg.Text = "3"
+      frm.tlbApri_ItemClick(frm.tlbApri, Nothing)
+      Assert.True(frm.oClePrin.bOpen)
+      Assert.Equal("10/06/2026", frm.edDatreg.Text)
+   End Sub
+
+   <Fact>
+   Public Sub FatturaConRitenuta_LaRigaFornitoreHaIlTipoMovimentoDellaCausale()
+      Dim frm As FRMCGPRIN = ApriForm()
+      Dim nNumreg As Integer = Fattura(frm, 21, 20000032, 1000D)
+      AlProssimo(Of FRMCGPEFT)(Sub(d) d.cmdOk.PerformClick())
+      Digita(frm, 30000002, frm.pn_dare, 1000D)
+      frm.tlbSalva_ItemClick(frm.tlbSalva, Nothing)
+      Assert.False(frm.oClePrin.bNew, String.Join(" | ", oApp.Messages))
+      Assert.Equal(1, CInt(Righe(nNumreg).Select("pn_conto = 20000032")(0)!pn_tipmovr))
+   End Sub
+
+End Class
