@@ -347,8 +347,14 @@ Public Class FRM__CHIL
       Return lst
    End Function
 
+   ''' <summary>Starts a program; where it can't be started here, the file it was to open is shown (its path and text).</summary>
    Public Sub NTSProcessStart(ByVal strExe As String, ByVal strArgs As String)
-      Process.Start(strExe, strArgs)
+      Try
+         Process.Start(strExe, strArgs)
+      Catch ex As System.ComponentModel.Win32Exception
+         oApp.MsgBoxInfo("Impossibile avviare " & strExe & " (" & ex.Message & ")" & vbCrLf & strArgs &
+                         If(IO.File.Exists(strArgs), vbCrLf & vbCrLf & IO.File.ReadAllText(strArgs), ""))
+      End Try
    End Sub
 
    ''' <summary>A long text in a window of its own, with its title.</summary>

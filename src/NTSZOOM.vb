@@ -67,9 +67,19 @@ Public Module NTSZOOM
          Case "ZOOMTABCAUC"
             ZoomTabe(86, strDitta, oParam)
          Case "ZOOMCONTIRECENTI"
+            ' strTipo "I": the VAT codes of the registrations of customer/supplier lContoCF; "A": the other accounts of them
+            If NTSCStr(oParam.strTipo) = "I" Then
+               Zoom("Codici IVA usati dal cliente/fornitore", "SELECT t.tb_codciva AS Codice, t.tb_desciva AS Descrizione, t.tb_aliq AS Aliquota, date(MAX(m.mi_datreg)) AS [Ultima reg.] " &
+                    "FROM MOVIVA m INNER JOIN TABCIVA t ON t.codditt = m.codditt AND t.tb_codciva = m.mi_codiva WHERE m.codditt = @p0 AND EXISTS (SELECT 1 FROM PRINOT c " &
+                    "WHERE c.codditt = @p0 AND c.pn_conto = @p1 AND date(c.pn_datreg) = date(m.mi_datreg) AND c.pn_numreg = m.mi_numreg) GROUP BY t.tb_codciva, t.tb_desciva, t.tb_aliq " &
+                    "ORDER BY MAX(m.mi_datreg) DESC, MAX(m.mi_numreg) DESC", oParam, "", "", strDitta, oParam.lContoCF)
+               Return
+            End If
+            Dim lContoCF As Integer = If(NTSCStr(oParam.strTipo) = "A", oParam.lContoCF, 0)
             Zoom("Conti usati di recente", "SELECT a.an_conto AS Conto, a.an_descr1 AS Descrizione, a.an_tipo AS Tipo, date(MAX(p.pn_datreg)) AS [Ultima reg.] " &
-                 "FROM PRINOT p INNER JOIN ANAGRA a ON a.codditt = p.codditt AND a.an_conto = p.pn_conto WHERE p.codditt = @p0 " &
-                 "GROUP BY a.an_conto, a.an_descr1, a.an_tipo ORDER BY MAX(p.pn_datreg) DESC, MAX(p.pn_numreg) DESC LIMIT 30", oParam, "", "", strDitta)
+                 "FROM PRINOT p INNER JOIN ANAGRA a ON a.codditt = p.codditt AND a.an_conto = p.pn_conto WHERE p.codditt = @p0 AND (@p1 = 0 OR (p.pn_conto <> @p1 AND " &
+                 "EXISTS (SELECT 1 FROM PRINOT c WHERE c.codditt = @p0 AND c.pn_conto = @p1 AND c.pn_datreg = p.pn_datreg AND c.pn_numreg = p.pn_numreg))) " &
+                 "GROUP BY a.an_conto, a.an_descr1, a.an_tipo ORDER BY MAX(p.pn_datreg) DESC, MAX(p.pn_numreg) DESC LIMIT 30", oParam, "", "", strDitta, lContoCF)
          Case "ZOOMANADITASD"
             Zoom("Sedi/attività della ditta", "SELECT sd_codstsa AS Codice, sd_descr AS Descrizione FROM ANADITASD WHERE codditt = @p0 ORDER BY sd_codstsa",
                  oParam, "", "", strDitta)

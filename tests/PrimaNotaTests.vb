@@ -110,6 +110,23 @@ Public Class PrimaNotaTests
    End Sub
 
    <Fact>
+   Public Sub ZoomRecentiCliFor_CodiciIvaEContiDelleSueRegistrazioni()
+      Registra("01/02/2026", 901, 11, 20000001, "A", 104D, 1, 30000001, "D", 100D, 0, 14000001, "D", 4D, 0)
+      Registra("01/02/2026", 902, 1, 11000001, "D", 110D, 1, 40000001, "A", 100D, 0, 24000001, "A", 10D, 0)
+      oApp.DbExec("INSERT INTO MOVIVA (codditt, mi_datreg, mi_numreg, mi_riga, mi_codiva) VALUES ('DEMO', '2026-02-01 00:00:00', 901, 1, 4), " &
+                  "('DEMO', '2026-02-01 00:00:00', 901, 2, 22), ('DEMO', '2026-02-01 00:00:00', 902, 1, 10)")
+      Dim frm As FRMCGPRIN = ApriForm()
+      Fattura(frm, 11, 20000001, 100D)
+      frm.grIva.Focus()
+      frm.grvIva.FocusedColumn = frm.MI_CODIVA
+      Assert.Equal({"22", "4"}, Zoom("4", Sub() frm.tlbZoomCodiciIvaCliFor_ItemClick(frm.tlbZoomCodiciIvaCliFor, Nothing)).OrderByDescending(Function(s) s.Length))
+      Assert.Equal(4, CInt(frm.grvIva.NTSGetCurrentDataRow()!mi_codiva))
+      frm.grContr.Focus()
+      frm.grvContr.FocusedColumn = frm.pn_conto
+      Assert.Equal({"14000001", "30000001"}, Zoom("30000001", Sub() frm.tlbZoomSottocontiCliFor_ItemClick(frm.tlbZoomSottocontiCliFor, Nothing)).OrderBy(Function(s) s))
+   End Sub
+
+   <Fact>
    Public Sub FatturaConRitenuta_LaRigaFornitoreHaIlTipoMovimentoDellaCausale()
       Dim frm As FRMCGPRIN = ApriForm()
       Dim nNumreg As Integer = Fattura(frm, 21, 20000032, 1000D)
@@ -118,6 +135,28 @@ Public Class PrimaNotaTests
       frm.tlbSalva_ItemClick(frm.tlbSalva, Nothing)
       Assert.False(frm.oClePrin.bNew, String.Join(" | ", oApp.Messages))
       Assert.Equal(1, CInt(Righe(nNumreg).Select("pn_conto = 20000032")(0)!pn_tipmovr))
+   End Sub
+
+   <Fact>
+   Public Sub FileBancoposta_IlLogSiVedeELaSelezioneProsegue()
+      Registra(DATREG, 900, 1, 11000001, "D", 1220D, 15, 40000001, "A", 1220D, 0)
+      oApp.DbExec("INSERT INTO SCADEN (codditt, sc_conto, sc_annpar, sc_numpar, sc_numrata, sc_datsca, sc_importo) VALUES ('DEMO', 11000001, 2026, 15, 1, '2026-04-09 00:00:00', 610)")
+      Dim strFile As String = IO.Path.Combine(strDir, "BancoPosta.txt")
+      IO.File.WriteAllLines(strFile, {"0000123456782604158960000061000202600000001500141", "0000123456782604158960000061000202600000001500949"})
+      Dim frm As FRMCGPRIN = ApriForm()
+      Nuova(frm, 30)
+      frm.grContr.Focus()
+      AlProssimo(Of FRMCGFILE)(Sub(f)
+                                  f.edFile.Text = strFile
+                                  f.cmdOk_Click(f.cmdOk, EventArgs.Empty)
+                               End Sub)
+      AlProssimo(Of FRMCGHLSC)(Sub(f)
+                                  f.edCassa.Text = "10200001"
+                                  f.Conferma()
+                               End Sub)
+      frm.tlbScadBancoposta_ItemClick(frm.tlbScadBancoposta, Nothing)
+      Assert.Contains(oApp.Messages, Function(m) m.Contains("Riga 2: nessuna scadenza aperta"))
+      Assert.Equal(610D, frm.dsPrin.Tables("PRINOT").Select("pn_riga > 0 AND pn_conto = 10200001").Sum(Function(r) CDec(r!pn_dare)))
    End Sub
 
 End Class
