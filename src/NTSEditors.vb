@@ -349,6 +349,16 @@ Public Class NTSButton
          ContextMenuStrip = value
       End Set
    End Property
+
+   ''' <summary>
+   ''' Mono lays the caption out in the padded client area less 4 px a side and leaves out a line taller than that:
+   ''' a low button (20 px) gets a negative vertical padding that makes room for one line, centred as before.
+   ''' </summary>
+   Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
+      Dim n As Integer = Math.Max(0, (Font.Height + 10 - ClientSize.Height + 1) \ 2)
+      If Padding.Top <> -n Then Padding = New Padding(0, -n, 0, -n)
+      MyBase.OnLayout(e)
+   End Sub
 End Class
 
 ''' <summary>

@@ -630,15 +630,22 @@ Namespace DevExpress.XtraEditors
          Invalidate()
       End Sub
 
+      ''' <summary>Where the children are laid out: inside the frame, below the caption band.</summary>
+      Public Overrides ReadOnly Property DisplayRectangle As Rectangle
+         Get
+            Dim nTop As Integer = If(bShowCaption, If(AppearanceCaption.Font, Font).Height + 6, 2)
+            Return New Rectangle(2, nTop, Math.Max(0, ClientSize.Width - 4), Math.Max(0, ClientSize.Height - nTop - 2))
+         End Get
+      End Property
+
       Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
          MyBase.OnPaint(e)
-         Dim nTop As Integer = 0
+         Dim rc As Rectangle = DisplayRectangle
          If bShowCaption Then
             Dim fnt As Font = If(AppearanceCaption.Font, Font)
-            nTop = fnt.Height + 2
-            TextRenderer.DrawText(e.Graphics, Text, fnt, New Point(4, 1), If(AppearanceCaption.Options.UseForeColor, AppearanceCaption.ForeColor, ForeColor))
+            TextRenderer.DrawText(e.Graphics, Text, fnt, New Point(4, (rc.Top - fnt.Height) \ 2), If(AppearanceCaption.Options.UseForeColor, AppearanceCaption.ForeColor, ForeColor))
          End If
-         ControlPaint.DrawBorder(e.Graphics, New Rectangle(0, nTop, Width, Height - nTop), SystemColors.ControlDark, ButtonBorderStyle.Solid)
+         ControlPaint.DrawBorder(e.Graphics, Rectangle.Inflate(rc, 1, 1), SystemColors.ControlDark, ButtonBorderStyle.Solid)
       End Sub
    End Class
 End Namespace

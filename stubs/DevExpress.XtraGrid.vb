@@ -388,7 +388,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
          dgv.AutoSizeColumnsMode = If(OptionsView.ColumnAutoWidth, DataGridViewAutoSizeColumnsMode.Fill, DataGridViewAutoSizeColumnsMode.None)
          dgv.AlternatingRowsDefaultCellStyle.BackColor = If(OptionsView.EnableAppearanceEvenRow, Color.FromArgb(240, 244, 250), Color.Empty)
          dgv.SelectionMode = If(OptionsSelection.EnableAppearanceFocusedRow, DataGridViewSelectionMode.FullRowSelect, DataGridViewSelectionMode.CellSelect)
-         If Math.Max(RowHeight, MinRowHeight) > 0 Then dgv.RowTemplate.Height = Math.Max(RowHeight, MinRowHeight)
+         ' Mono draws a cell's text only when the row holds a line of its font, one pixel of border and three of margin.
+         If Math.Max(RowHeight, MinRowHeight) > 0 Then dgv.RowTemplate.Height = Math.Max(Math.Max(RowHeight, MinRowHeight), dgv.Font.Height + 5)
          For Each col As GridColumn In Columns
             col.Apply()
          Next

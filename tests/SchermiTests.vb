@@ -1,0 +1,37 @@
+Imports System.Drawing
+
+''' <summary>What the screens show and how their grids and fields behave under Mono, through the forms' own handlers, behind the licence.</summary>
+Public Class SchermiTests
+   Inherits TestBase
+
+   Private Const DATREG As String = "10/03/2026"
+
+   Private Function ApriForm() As FRMCGPRIN
+      oMenu.Moduli = 1 : oMenu.ModuliExt = 1024
+      Dim frm As FRMCGPRIN = Apri(Of FRMCGPRIN)()
+      frm.edDatreg.Text = DATREG
+      Return frm
+   End Function
+
+   ''' <summary>Pixels of rc (client coordinates of ctrl) that differ from its first one: what is drawn on the background.</summary>
+   Private Shared Function Inchiostro(ByVal ctrl As Control, ByVal rc As Rectangle) As Integer
+      Using bmp As New Bitmap(ctrl.Width, ctrl.Height)
+         ctrl.DrawToBitmap(bmp, New Rectangle(Point.Empty, ctrl.Size))
+         Dim clr As Color = bmp.GetPixel(rc.X, rc.Y)
+         Return (From x In Enumerable.Range(rc.X, rc.Width) From y In Enumerable.Range(rc.Y, rc.Height) Where bmp.GetPixel(x, y) <> clr).Count
+      End Using
+   End Function
+
+   <Fact>
+   Public Sub CelleEPulsantiMostranoIlTesto_TitoloDelGruppoFuoriDaiCampi()
+      Dim frm As FRMCGPRIN = ApriForm()
+      Nuova(frm, 1)
+      Valida(frm.edConto, "11000001", AddressOf frm.edConto_Validated)
+      Valida(frm.edTotdoc, "122", AddressOf frm.edTotdoc_Validated)
+      Dim dgv As DataGridView = CType(frm.grContr.Controls(0), DataGridView)
+      Assert.Equal(11000001, CInt(frm.grvContr.GetRowCellValue(0, frm.pn_conto)))
+      Assert.True(Inchiostro(dgv, Rectangle.Inflate(dgv.GetCellDisplayRectangle(dgv.Columns(frm.pn_conto.Name).Index, 0, False), -2, -2)) > 0)
+      Assert.True(Inchiostro(frm.cmdScadenze, Rectangle.Inflate(frm.cmdScadenze.ClientRectangle, -3, -3)) > 0)
+      Assert.True(frm.NtsPanel1.Top >= frm.fmIVA.Font.Height)
+   End Sub
+End Class
