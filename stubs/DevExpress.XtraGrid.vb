@@ -725,7 +725,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
       ''' <summary>Raises FocusedRowChanged / FocusedColumnChanged for the focus moves not told yet (after a move is complete).</summary>
       Friend Sub RaiseFocusEvents()
-         If bSyncing OrElse dgv Is Nothing OrElse bInFocusEvent OrElse nHold > 0 Then Return
+         ' A grid being disposed (Mono moves its current cell while it clears the rows) tells no focus moves.
+         If bSyncing OrElse dgv Is Nothing OrElse bInFocusEvent OrElse nHold > 0 OrElse oGrid.Disposing OrElse oGrid.IsDisposed Then Return
          bInFocusEvent = True
          Try
             For n As Integer = 1 To 10

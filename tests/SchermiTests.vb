@@ -34,4 +34,24 @@ Public Class SchermiTests
       Assert.True(Inchiostro(frm.cmdScadenze, Rectangle.Inflate(frm.cmdScadenze.ClientRectangle, -3, -3)) > 0)
       Assert.True(frm.NtsPanel1.Top >= frm.fmIVA.Font.Height)
    End Sub
+
+   <Fact>
+   Public Sub RigaIvaDigitataEChiusura_NessunErrore()
+      Dim frm As FRMCGPRIN = ApriForm()
+      Nuova(frm, 1)
+      Valida(frm.edNumdoc, "5", AddressOf frm.edNumdoc_Validated)
+      Valida(frm.edDatdoc, DATREG, AddressOf frm.edDatdoc_Validated)
+      Valida(frm.edConto, "11000001", AddressOf frm.edConto_Validated)
+      Valida(frm.edTotdoc, "244", AddressOf frm.edTotdoc_Validated)
+      frm.grIva.Focus()
+      frm.grvIva.FocusedColumn = frm.MI_CODIVA
+      frm.grvIva.SetFocusedValue(22)
+      frm.grvIva.FocusedColumn = frm.MI_IMPONIB
+      frm.grvIva.SetFocusedValue(100D)
+      frm.grContr.Focus()
+      oApp.Answers.Enqueue(DialogResult.Yes)
+      frm.tlbEsci_ItemClick(frm.tlbEsci, Nothing)
+      Assert.True(frm.IsDisposed)
+      Assert.Equal({"Ripristinare le modifiche"}, oApp.Messages.Select(Function(m) m.Substring(0, 25)))
+   End Sub
 End Class
