@@ -813,11 +813,15 @@ Namespace DevExpress.XtraGrid.Views.Grid
          ShowError(e.Exception.Message)
       End Sub
 
-      ''' <summary>Before the focus leaves row nRow: an edited row is validated (ValidateRow); False keeps the focus in it.</summary>
+      ''' <summary>
+      ''' Before the focus leaves row nRow: an edited row is validated (ValidateRow); False keeps the focus in it. A row
+      ''' typed on the new item row is validated as a row of the table, with its own handle.
+      ''' </summary>
       Friend Function RowLeaving(ByVal nRow As Integer) As Boolean
          If dgv.IsCurrentCellInEditMode AndAlso Not dgv.EndEdit() Then Return False
          Dim dr As DataRow = DrvAt(nRow)?.Row
          If dr Is Nothing OrElse dr IsNot drEdited Then Return True
+         If dr Is drNew Then drNew = Nothing
          Dim a As New RowAllowEventArgs(HandleOf(nRow), True)
          RaiseEvent ValidateRow(Me, a)
          If a.Allow Then drLeaving = dr : nLeavingHandle = a.RowHandle

@@ -54,4 +54,34 @@ Public Class SchermiTests
       Assert.True(frm.IsDisposed)
       Assert.Equal({"Ripristinare le modifiche"}, oApp.Messages.Select(Function(m) m.Substring(0, 25)))
    End Sub
+
+   <Fact>
+   Public Sub RigaIvaDigitataInRegimeDelMargine_ApreIBeniUsati()
+      oMenu.Moduli = 1 Or 256
+      Dim frm As FRMCGPRIN = ApriForm()
+      Nuova(frm, 13)
+      Valida(frm.edNumdoc, "5", AddressOf frm.edNumdoc_Validated)
+      Valida(frm.edDatdoc, DATREG, AddressOf frm.edDatdoc_Validated)
+      Valida(frm.edConto, "20000001", AddressOf frm.edConto_Validated)
+      Valida(frm.edTotdoc, "1500", AddressOf frm.edTotdoc_Validated)
+      frm.grIva.Focus()
+      frm.grvIva.FocusedColumn = frm.MI_CODIVA
+      frm.grvIva.SetFocusedValue(8)
+      frm.grvIva.FocusedColumn = frm.MI_IMPONIB
+      frm.grvIva.SetFocusedValue(1500D)
+      Dim dImporto As Decimal = 0
+      AlProssimo(Of FRMCGUSAT)(Sub(f)
+                                  dImporto = CDec(f.lbImporto.Text)
+                                  f.dsUsat.Tables("MOVUSAT").Rows(0)!mu_importo = dImporto
+                                  f.cmdOk_Click(f.cmdOk, EventArgs.Empty)
+                               End Sub)
+      ' Enter after Enter off the row, as the user leaves it
+      Dim dr As DataRow = frm.grvIva.NTSGetCurrentDataRow()
+      For i As Integer = 1 To 20
+         If frm.grvIva.NTSGetCurrentDataRow() IsNot dr Then Exit For
+         frm.grvIva.NTSMoveNextColunn()
+      Next
+      Assert.Equal(1500D, dImporto)
+      Assert.Equal(1, frm.dsPrin.Tables("MOVUSAT").Rows.Count)
+   End Sub
 End Class
