@@ -158,11 +158,12 @@ Public Class NTSGridView
       GridControl?.Refresh()
    End Sub
 
-   ''' <summary>Focuses the new item row, on the column named strFirstColumn (on the first one if "").</summary>
+   ''' <summary>Stores the row being typed, then focuses the new item row on the column named strFirstColumn (on the first one if "").</summary>
    Public Sub NTSNuovo(ByVal strFirstColumn As String)
       If Not OptionsBehavior.AllowAddRows Then Return
       PostEditor()
       GridControl?.Focus()
+      If Not UpdateCurrentRow() Then Return
       FocusedRowHandle = DevExpress.XtraGrid.GridControl.NewItemRowHandle
       If strFirstColumn <> "" AndAlso Columns(strFirstColumn) IsNot Nothing Then FocusedColumn = Columns(strFirstColumn) Else MoveFirstColumn()
    End Sub

@@ -828,6 +828,13 @@ Namespace DevExpress.XtraGrid.Views.Grid
          Return a.Allow
       End Function
 
+      ''' <summary>Validates the focused row and stores it as leaving it does (ValidateRow, RowUpdated); False when it is refused.</summary>
+      Public Function UpdateCurrentRow() As Boolean
+         If dgv Is Nothing OrElse CurrentIndex < 0 OrElse Not RowLeaving(CurrentIndex) Then Return False
+         RowLeft(True)
+         Return True
+      End Function
+
       ''' <summary>After the focus left the edited row (bLeft): the row is stored and RowUpdated raised.</summary>
       Friend Sub RowLeft(ByVal bLeft As Boolean)
          Dim dr As DataRow = drLeaving

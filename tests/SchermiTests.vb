@@ -7,7 +7,7 @@ Public Class SchermiTests
    Private Const DATREG As String = "10/03/2026"
 
    Private Function ApriForm() As FRMCGPRIN
-      oMenu.Moduli = 1 : oMenu.ModuliExt = 1024
+      oMenu.Moduli = oMenu.Moduli Or 1 : oMenu.ModuliExt = 1024
       Dim frm As FRMCGPRIN = Apri(Of FRMCGPRIN)()
       frm.edDatreg.Text = DATREG
       Return frm
@@ -57,7 +57,6 @@ Public Class SchermiTests
 
    <Fact>
    Public Sub RigaIvaDigitataInRegimeDelMargine_ApreIBeniUsati()
-      oMenu.Moduli = 1 Or 256
       Dim frm As FRMCGPRIN = ApriForm()
       Nuova(frm, 13)
       Valida(frm.edNumdoc, "5", AddressOf frm.edNumdoc_Validated)
@@ -83,5 +82,37 @@ Public Class SchermiTests
       Next
       Assert.Equal(1500D, dImporto)
       Assert.Equal(1, frm.dsPrin.Tables("MOVUSAT").Rows.Count)
+   End Sub
+
+   <Fact>
+   Public Sub NuovoNeiCespiti_SalvaLaRigaDigitataEPassaAUnaNuova()
+      oMenu.Moduli = 256
+      Dim frm As FRMCGPRIN = ApriForm()
+      Nuova(frm, 12)
+      Valida(frm.edNumdoc, "5", AddressOf frm.edNumdoc_Validated)
+      Valida(frm.edDatdoc, DATREG, AddressOf frm.edDatdoc_Validated)
+      Valida(frm.edConto, "20000001", AddressOf frm.edConto_Validated)
+      Valida(frm.edTotdoc, "1220", AddressOf frm.edTotdoc_Validated)
+      frm.grIva.Focus()
+      frm.grvIva.FocusedColumn = frm.MI_CODIVA
+      frm.grvIva.SetFocusedValue(22)
+      frm.grvIva.FocusedColumn = frm.MI_IMPONIB
+      frm.grvIva.SetFocusedValue(1000D)
+      frm.grContr.Focus()
+      Dim lCespiti As List(Of Integer) = Nothing
+      AlProssimo(Of FRMCGCEMO)(Sub(f)
+                                  Valida(f.edCausale, "1", AddressOf f.edCausale_Validated)
+                                  For nCespite As Integer = 1 To 2
+                                     f.tlbNuovo_ItemClick(f.tlbNuovo, Nothing)
+                                     f.grvCemo.SetFocusedValue(nCespite)
+                                     f.grvCemo.FocusedColumn = f.me_valore
+                                     f.grvCemo.SetFocusedValue(500D)
+                                  Next
+                                  lCespiti = f.dsCemo.Tables("MOVCESP").Rows.Cast(Of DataRow).Select(Function(r) CInt(r!me_codcesp)).ToList
+                               End Sub)
+      ' the amount of the fixed-asset account's row opens the movements
+      frm.grvContr.FocusedColumn = frm.pn_dare
+      frm.grvContr.SetFocusedValue(1000D)
+      Assert.Equal({1, 2}, lCespiti)
    End Sub
 End Class
