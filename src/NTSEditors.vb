@@ -504,6 +504,17 @@ Public Class NTSComboBox
          Next
       End If
       If objSel IsNot Nothing Then SelectedValue = objSel
+      If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf SelectFirst))
+   End Sub
+
+   ''' <summary>As a bound ComboBox does, the list selects its first item once the code that fills it has chosen none.</summary>
+   Private Sub SelectFirst()
+      If Not IsDisposed AndAlso SelectedIndex < 0 AndAlso lstValues.Count > 0 Then SelectedIndex = 0
+   End Sub
+
+   Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
+      MyBase.OnHandleCreated(e)
+      BeginInvoke(New MethodInvoker(AddressOf SelectFirst))
    End Sub
 
    Protected Overrides Sub OnSelectedIndexChanged(ByVal e As EventArgs)

@@ -115,4 +115,18 @@ Public Class SchermiTests
       frm.grvContr.SetFocusedValue(1000D)
       Assert.Equal({1, 2}, lCespiti)
    End Sub
+
+   <Fact>
+   Public Sub ApriDaProtocollo_SenzaToccareIlTipoRegistroCercaNelPrimo()
+      Dim frm As FRMCGPRIN = ApriForm()
+      Dim strTipo As String = Nothing
+      AlProssimo(Of FRMCGSPRO)(Sub(f)
+                                  strTipo = f.cbTiporeg.Text
+                                  f.edNumprot.Text = "1"
+                                  f.cmdOk_Click(f.cmdOk, EventArgs.Empty)
+                               End Sub)
+      frm.tlbApridaNumprot_ItemClick(frm.tlbApridaNumprot, Nothing)
+      Assert.Equal("Acquisti", strTipo)
+      Assert.Equal({"Non è stata trovata nessuna registrazione con gli estremi indicati"}, oApp.Messages)
+   End Sub
 End Class
