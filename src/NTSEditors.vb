@@ -124,12 +124,13 @@ Public MustInherit Class NTSTextBox
       MyBase.OnValidating(e)
    End Sub
 
+   ''' <summary>ValidatedAndChanged (when the text changed) comes before Validated.</summary>
    Protected Overrides Sub OnValidated(ByVal e As EventArgs)
-      MyBase.OnValidated(e)
       If Text <> strTextEnter Then
          strTextEnter = Text
          RaiseEvent ValidatedAndChanged(Me, EventArgs.Empty)
       End If
+      MyBase.OnValidated(e)
       strTextEnter = Text
       NTSOldValue = Text
    End Sub

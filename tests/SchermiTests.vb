@@ -129,4 +129,16 @@ Public Class SchermiTests
       Assert.Equal("Acquisti", strTipo)
       Assert.Equal({"Non è stata trovata nessuna registrazione con gli estremi indicati"}, oApp.Messages)
    End Sub
+
+   <Fact>
+   Public Sub ContoConDichiarazioni_LaLookupSiApreLasciandoIlCampo()
+      Dim frm As FRMCGPRIN = ApriForm()
+      Nuova(frm, 1)
+      frm.edConto.Focus()
+      frm.edConto.Text = "11000002"
+      Dim lDich As List(Of String) = Nothing
+      AlProssimo(Of FRMZOOM)(Sub(z) lDich = z.grZoom.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value.ToString).ToList)
+      frm.ValidaLastControl()
+      Assert.Equal({"1"}, lDich)
+   End Sub
 End Class
