@@ -291,7 +291,9 @@ Public Class FRM__CHIL
       End If
       If NTSZOOM.strIn = strValue Then Return
       If grv Is Nothing Then
-         ctrl.Text = NTSZOOM.strIn
+         ' The pick goes where the user types: the field's validation measures it from the value the edit began with.
+         Dim edTesto As Control = If(ctrl.Controls.OfType(Of TextBox)().FirstOrDefault(), ctrl)
+         edTesto.Text = NTSZOOM.strIn
          ctrl.Focus()
       Else
          grv.SetFocusedValue(NTSZOOM.strIn)

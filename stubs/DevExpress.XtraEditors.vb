@@ -356,7 +356,10 @@ Namespace DevExpress.XtraEditors
          End Get
       End Property
 
-      ''' <summary>Text set by code; outside an edit the text it replaces becomes OldEditValue.</summary>
+      ''' <summary>
+      ''' Text set by code; outside an edit the text it replaces becomes OldEditValue, during an edit the text set does
+      ''' (the edit is then measured from it).
+      ''' </summary>
       <Browsable(True)>
       Public Overrides Property Text As String
          Get
@@ -366,6 +369,7 @@ Namespace DevExpress.XtraEditors
             If Inner Is Nothing Then Return
             If Not ContainsFocus Then objOldEditValue = Inner.Text
             Inner.Text = If(value, "")
+            If ContainsFocus Then objOldEditValue = Inner.Text
          End Set
       End Property
 

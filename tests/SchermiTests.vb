@@ -141,4 +141,25 @@ Public Class SchermiTests
       frm.ValidaLastControl()
       Assert.Equal({"1"}, lDich)
    End Sub
+
+   <Fact>
+   Public Sub ApertaDalMenuConAPRI_IlNumeroResta()
+      Dim frm As FRMCGPRIN = ApriForm()
+      frm.edDatreg.Text = "12/06/2026"
+      Nuova(frm, 9999)
+      Dim nNumreg As Integer = CInt(frm.edNumreg.Text)
+      frm.grContr.Focus()
+      For Each nConto As Integer In {10100001, 10200001}
+         frm.grvContr.FocusedColumn = frm.pn_conto
+         frm.grvContr.SetFocusedValue(nConto)
+         frm.grvContr.FocusedColumn = If(nConto = 10100001, frm.pn_dare, frm.pn_avere)
+         frm.grvContr.SetFocusedValue(50D)
+         frm.grvContr.NTSNuovo("")
+      Next
+      frm.tlbSalva_ItemClick(frm.tlbSalva, Nothing)
+      frm.Close()
+      Dim frm2 As FRMCGPRIN = Apri(Of FRMCGPRIN)(New CLE__CLDP With {.strParam = "APRI;12/06/2026;" & nNumreg.ToString("000000000")})
+      Assert.True(frm2.oClePrin.bOpen, String.Join(" | ", oApp.Messages))
+      Assert.Equal(nNumreg.ToString, frm2.edNumreg.Text)
+   End Sub
 End Class

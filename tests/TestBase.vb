@@ -101,7 +101,8 @@ Public MustInherit Class TestBase
 
    ''' <summary>A header field typed and left: its text, then the form's Validated handler.</summary>
    Protected Shared Sub Valida(ByVal ed As Control, ByVal strText As String, ByVal handler As Action(Of Object, EventArgs))
-      ed.Text = strText
+      Dim edInner As Control = If(TypeOf ed Is DevExpress.XtraEditors.TextEdit, ed.Controls.OfType(Of TextBox).First(), ed)
+      edInner.Text = strText
       handler(ed, EventArgs.Empty)
    End Sub
 
