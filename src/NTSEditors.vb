@@ -124,12 +124,13 @@ Public MustInherit Class NTSTextBox
       MyBase.OnValidating(e)
    End Sub
 
+   ''' <summary>ValidatedAndChanged (when the text changed) comes before Validated.</summary>
    Protected Overrides Sub OnValidated(ByVal e As EventArgs)
-      MyBase.OnValidated(e)
       If Text <> strTextEnter Then
          strTextEnter = Text
          RaiseEvent ValidatedAndChanged(Me, EventArgs.Empty)
       End If
+      MyBase.OnValidated(e)
       strTextEnter = Text
       NTSOldValue = Text
    End Sub
@@ -349,6 +350,16 @@ Public Class NTSButton
          ContextMenuStrip = value
       End Set
    End Property
+
+   ''' <summary>
+   ''' Mono lays the caption out in the padded client area less 4 px a side and leaves out a line taller than that:
+   ''' a low button (20 px) gets a negative vertical padding that makes room for one line, centred as before.
+   ''' </summary>
+   Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
+      Dim n As Integer = Math.Max(0, (Font.Height + 10 - ClientSize.Height + 1) \ 2)
+      If Padding.Top <> -n Then Padding = New Padding(0, -n, 0, -n)
+      MyBase.OnLayout(e)
+   End Sub
 End Class
 
 ''' <summary>
@@ -494,6 +505,17 @@ Public Class NTSComboBox
          Next
       End If
       If objSel IsNot Nothing Then SelectedValue = objSel
+      If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf SelectFirst))
+   End Sub
+
+   ''' <summary>As a bound ComboBox does, the list selects its first item once the code that fills it has chosen none.</summary>
+   Private Sub SelectFirst()
+      If Not IsDisposed AndAlso SelectedIndex < 0 AndAlso lstValues.Count > 0 Then SelectedIndex = 0
+   End Sub
+
+   Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
+      MyBase.OnHandleCreated(e)
+      BeginInvoke(New MethodInvoker(AddressOf SelectFirst))
    End Sub
 
    Protected Overrides Sub OnSelectedIndexChanged(ByVal e As EventArgs)

@@ -388,7 +388,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
          dgv.AutoSizeColumnsMode = If(OptionsView.ColumnAutoWidth, DataGridViewAutoSizeColumnsMode.Fill, DataGridViewAutoSizeColumnsMode.None)
          dgv.AlternatingRowsDefaultCellStyle.BackColor = If(OptionsView.EnableAppearanceEvenRow, Color.FromArgb(240, 244, 250), Color.Empty)
          dgv.SelectionMode = If(OptionsSelection.EnableAppearanceFocusedRow, DataGridViewSelectionMode.FullRowSelect, DataGridViewSelectionMode.CellSelect)
-         If Math.Max(RowHeight, MinRowHeight) > 0 Then dgv.RowTemplate.Height = Math.Max(RowHeight, MinRowHeight)
+         ' Mono draws a cell's text only when the row holds a line of its font, one pixel of border and three of margin.
+         If Math.Max(RowHeight, MinRowHeight) > 0 Then dgv.RowTemplate.Height = Math.Max(Math.Max(RowHeight, MinRowHeight), dgv.Font.Height + 5)
          For Each col As GridColumn In Columns
             col.Apply()
          Next
@@ -724,7 +725,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
       ''' <summary>Raises FocusedRowChanged / FocusedColumnChanged for the focus moves not told yet (after a move is complete).</summary>
       Friend Sub RaiseFocusEvents()
-         If bSyncing OrElse dgv Is Nothing OrElse bInFocusEvent OrElse nHold > 0 Then Return
+         ' A grid being disposed (Mono moves its current cell while it clears the rows) tells no focus moves.
+         If bSyncing OrElse dgv Is Nothing OrElse bInFocusEvent OrElse nHold > 0 OrElse oGrid.Disposing OrElse oGrid.IsDisposed Then Return
          bInFocusEvent = True
          Try
             For n As Integer = 1 To 10
@@ -811,15 +813,26 @@ Namespace DevExpress.XtraGrid.Views.Grid
          ShowError(e.Exception.Message)
       End Sub
 
-      ''' <summary>Before the focus leaves row nRow: an edited row is validated (ValidateRow); False keeps the focus in it.</summary>
+      ''' <summary>
+      ''' Before the focus leaves row nRow: an edited row is validated (ValidateRow); False keeps the focus in it. A row
+      ''' typed on the new item row is validated as a row of the table, with its own handle.
+      ''' </summary>
       Friend Function RowLeaving(ByVal nRow As Integer) As Boolean
          If dgv.IsCurrentCellInEditMode AndAlso Not dgv.EndEdit() Then Return False
          Dim dr As DataRow = DrvAt(nRow)?.Row
          If dr Is Nothing OrElse dr IsNot drEdited Then Return True
+         If dr Is drNew Then drNew = Nothing
          Dim a As New RowAllowEventArgs(HandleOf(nRow), True)
          RaiseEvent ValidateRow(Me, a)
          If a.Allow Then drLeaving = dr : nLeavingHandle = a.RowHandle
          Return a.Allow
+      End Function
+
+      ''' <summary>Validates the focused row and stores it as leaving it does (ValidateRow, RowUpdated); False when it is refused.</summary>
+      Public Function UpdateCurrentRow() As Boolean
+         If dgv Is Nothing OrElse CurrentIndex < 0 OrElse Not RowLeaving(CurrentIndex) Then Return False
+         RowLeft(True)
+         Return True
       End Function
 
       ''' <summary>After the focus left the edited row (bLeft): the row is stored and RowUpdated raised.</summary>
