@@ -1,4 +1,4 @@
-''' <summary>
+﻿''' <summary>
 ''' Business entity of the journal entry (prima nota): state, load and save of a registration. Header, rows
 ''' and VAT rows are in CLECGPRIN.Testata.vb and CLECGPRIN.Righe.vb; members of later steps in CLECGPRIN.Altri.vb.
 ''' </summary>
@@ -266,9 +266,16 @@ Partial Public Class CLECGPRIN
       oApp.DbExec("DELETE FROM TABREGB WHERE codditt = @p0 AND tb_anno = @p1 AND tb_numreg = @p2", strDitta, nEscompCorr, lNumeroReg)
    End Sub
 
-   ''' <summary>Discards the changes of the current registration: its tables start again empty and the header is reset.</summary>
+   ''' <summary>
+   ''' Discards the changes of the current registration: its tables start again empty (the causale's steps stay, the
+   ''' grids read them while they lose the focus) and the header is reset.
+   ''' </summary>
    Public Sub Ripristina()
-      If dsPrin IsNot Nothing Then CreaTabelle()
+      If dsPrin IsNot Nothing Then
+         For Each dt As DataTable In dsPrin.Tables
+            If dt.TableName <> "CAUCSET" Then dt.Clear()
+         Next
+      End If
       AzzeraTestata()
       PrinIsChanged = False
    End Sub

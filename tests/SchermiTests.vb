@@ -48,7 +48,6 @@ Public Class SchermiTests
       frm.grvIva.SetFocusedValue(22)
       frm.grvIva.FocusedColumn = frm.MI_IMPONIB
       frm.grvIva.SetFocusedValue(100D)
-      frm.grContr.Focus()
       oApp.Answers.Enqueue(DialogResult.Yes)
       frm.tlbEsci_ItemClick(frm.tlbEsci, Nothing)
       Assert.True(frm.IsDisposed)
