@@ -61,8 +61,50 @@ Public Class FRM__CHIL
          If TypeOf ctrl Is DevExpress.XtraEditors.ButtonEdit AndAlso ctrl.GetType.GetProperty("NTSZoomTable") IsNot Nothing Then
             AddHandler CType(ctrl, DevExpress.XtraEditors.ButtonEdit).ButtonClick, AddressOf NTSEditorButtonClick
          End If
+         NTSSetMenuZoomGest(ctrl)
       Next
    End Sub
+
+   ''' <summary>
+   ''' Context menu of a field, or of a grid's columns, whose record the form opens (NTSZoomGest handled): "Apri" raises
+   ''' NTSZoomGest with TipoEvento "OPEN" (read-only), "Modifica" with "" (for editing). A right click on a grid focuses its cell first.
+   ''' </summary>
+   Private Sub NTSSetMenuZoomGest(ByVal ctrl As Control)
+      Dim grv As NTSGridView = TryCast(TryCast(ctrl, NTSGrid)?.MainView, NTSGridView)
+      If grv Is Nothing Then
+         If Not TypeOf ctrl Is NTSTextBox OrElse Not CType(ctrl, NTSTextBox).NTSHasZoomGest Then Return
+      ElseIf Not grv.Columns.OfType(Of NTSGridColumn).Any(Function(c) c.NTSHasZoomGest) Then
+         Return
+      End If
+      Dim cms As New ContextMenuStrip
+      For Each strTipo As String In {"OPEN", ""}
+         Dim strEvento As String = strTipo
+         cms.Items.Add(If(strEvento = "OPEN", "Apri", "Modifica"), Nothing,
+                       Sub()
+                          Dim oTarget As Object = NTSZoomGestTarget(ctrl)
+                          If oTarget IsNot Nothing Then oTarget.NTSRaiseZoomGest(New NTSEventArgs(strEvento, ""))
+                       End Sub)
+      Next
+      AddHandler cms.Opening, Sub(s, e) e.Cancel = NTSZoomGestTarget(ctrl) Is Nothing
+      ctrl.ContextMenuStrip = cms
+      ' The inner text box and grid take the right click: they show this menu instead of their own.
+      For Each c As Control In ctrl.Controls
+         c.ContextMenu = Nothing
+         c.ContextMenuStrip = cms
+         Dim dgv As DataGridView = TryCast(c, DataGridView)
+         If dgv IsNot Nothing Then
+            AddHandler dgv.CellMouseDown, Sub(s, e) If e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then dgv.CurrentCell = dgv(e.ColumnIndex, e.RowIndex)
+         End If
+      Next
+   End Sub
+
+   ''' <summary>The field, or the focused grid column, whose NTSZoomGest the context menu raises (Nothing when it has none).</summary>
+   Private Function NTSZoomGestTarget(ByVal ctrl As Control) As Object
+      Dim grv As NTSGridView = TryCast(TryCast(ctrl, NTSGrid)?.MainView, NTSGridView)
+      If grv Is Nothing Then Return ctrl
+      Dim col As NTSGridColumn = TryCast(grv.FocusedColumn, NTSGridColumn)
+      Return If(col IsNot Nothing AndAlso col.NTSHasZoomGest, col, Nothing)
+   End Function
 
    Private Sub NTSEditorButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs)
       CType(sender, Control).Focus()

@@ -84,6 +84,13 @@ Public MustInherit Class NTSTextBox
       End Set
    End Property
 
+   ''' <summary>True when the form handles NTSZoomGest of this field (it opens the record of the code).</summary>
+   Public ReadOnly Property NTSHasZoomGest As Boolean
+      Get
+         Return NTSZoomGestEvent IsNot Nothing
+      End Get
+   End Property
+
    Public Sub NTSRaiseZoomGest(ByRef e As NTSEventArgs)
       bInZoom = True
       Try

@@ -242,6 +242,13 @@ Public Class NTSGridColumn
       RaiseEvent NTSZoomGest(Me, e)
    End Sub
 
+   ''' <summary>True when the form handles NTSZoomGest of this column (it opens the record of the code).</summary>
+   Public ReadOnly Property NTSHasZoomGest As Boolean
+      Get
+         Return NTSZoomGestEvent IsNot Nothing
+      End Get
+   End Property
+
    Private Sub SetParam(ByVal Menu As CLE__MENU, ByVal strCapt As String, ByVal tipo As TipoColonna)
       oMenu = Menu
       Caption = strCapt
