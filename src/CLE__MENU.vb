@@ -4,6 +4,10 @@
 ''' </summary>
 Public Class CLE__MENU
    Private strDittaAttiva As String
+   ' Programs whose company CambioDitta has set: called again outside the start of a program, it lets the user pick the company.
+   Private ReadOnly lstAvviati As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+   ' Programs in their first activation (FRM__CHIL): their start.
+   Friend nProgrammiInAvvio As Integer
 
    Public ReadOnly Property App As CLE__APP
 
@@ -42,7 +46,10 @@ Public Class CLE__MENU
 
    ''' <summary>
    ''' Makes strDitta the company of the program strBn after checking that the company exists and is licensed for
-   ''' the modules the program requires; refused, it says why and returns "".
+   ''' the modules the program requires; refused, it says why and returns "". Called again for a program it has
+   ''' started, after that program's start (its Cambio ditta item), it lets the user pick the company and checks it the same way; cancelled or
+   ''' refused, the current company stays. This program keeps no user rights: the user counts as supervisor, and
+   ''' bRet tells that there is another company to switch to.
    ''' </summary>
    Public Overridable Function CambioDitta(ByVal oParam As CLE__CLDP, ByVal strDitta As String, ByVal strBn As String, ByVal strX As String,
                                            ByRef Moduli As Integer, ByRef ModuliExt As Integer, ByRef ModuliSup As Integer,
@@ -51,9 +58,35 @@ Public Class CLE__MENU
       bRet = False
       bSupervisore = False
       If strDitta = "" Then strDitta = App.Ditta
+      If nProgrammiInAvvio = 0 AndAlso lstAvviati.Contains(strBn) Then
+         Dim strScelta As String = ScegliDitta(strDitta)
+         If strScelta <> strDitta AndAlso DittaAbilitata(strScelta, strBn, Moduli, ModuliExt, ModuliSup, ModuliSupExt, ModuliPtn, ModuliPtnExt) Then strDitta = strScelta
+      ElseIf DittaAbilitata(strDitta, strBn, Moduli, ModuliExt, ModuliSup, ModuliSupExt, ModuliPtn, ModuliPtnExt) Then
+         lstAvviati.Add(strBn)
+      Else
+         Return ""
+      End If
+      bSupervisore = True
+      bRet = NTSCInt(App.DbScalar("SELECT COUNT(*) FROM TABANAZ")) > 1
+      strDittaAttiva = strDitta
+      Return strDitta
+   End Function
+
+   ''' <summary>The company the user picks in the lookup window; strDitta when cancelled.</summary>
+   Private Function ScegliDitta(ByVal strDitta As String) As String
+      Using frm As New FRMZOOM("Ditte", App.DbQuery("SELECT codditt AS Ditta, tb_azrags1 AS [Ragione sociale], tb_azcitta AS [Città] FROM TABANAZ ORDER BY codditt"),
+                               strDitta, "", "", "")
+         If frm.ShowDialog() <> DialogResult.OK OrElse frm.RigaScelta Is Nothing Then Return strDitta
+         Return NTSCStr(frm.RigaScelta(0))
+      End Using
+   End Function
+
+   ''' <summary>True when strDitta exists and is licensed for the modules of the program strBn; otherwise it says why.</summary>
+   Private Function DittaAbilitata(ByVal strDitta As String, ByVal strBn As String, ByVal Moduli As Integer, ByVal ModuliExt As Integer, ByVal ModuliSup As Integer,
+                                   ByVal ModuliSupExt As Integer, ByVal ModuliPtn As Integer, ByVal ModuliPtnExt As Integer) As Boolean
       If NTSCInt(App.DbScalar("SELECT COUNT(*) FROM TABANAZ WHERE codditt = @p0", strDitta)) = 0 Then
          App.MsgBoxErr("Ditta '" & strDitta & "' inesistente.")
-         Return ""
+         Return False
       End If
       If (ModuliDittaDitt(strDitta) And Moduli) <> Moduli OrElse (ModuliExtDittaDitt(strDitta) And ModuliExt) <> ModuliExt OrElse
          (ModuliSupDittaDitt(strDitta) And ModuliSup) <> ModuliSup OrElse
@@ -62,11 +95,9 @@ Public Class CLE__MENU
          (SytaVan.Stubs.Licenza.Moduli(strDitta, "PTNEXT") And ModuliPtnExt) <> ModuliPtnExt Then
          App.MsgBoxErr("Programma " & strBn & " non abilitato per la ditta '" & strDitta & "':" & vbCrLf &
                        "la licenza non comprende i moduli richiesti dal programma (chiave di attivazione non valida).")
-         Return ""
+         Return False
       End If
-      bRet = True
-      strDittaAttiva = strDitta
-      Return strDitta
+      Return True
    End Function
 #End Region
 

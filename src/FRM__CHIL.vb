@@ -125,7 +125,13 @@ Public Class FRM__CHIL
    Private Sub NTSActivatedFirst()
       If Not bActivatedFirst Then
          bActivatedFirst = True
-         RaiseEvent ActivatedFirst(Me, EventArgs.Empty)
+         ' The first activation is the start of the program: meanwhile CLE__MENU.CambioDitta keeps the company handed.
+         If oMenu IsNot Nothing Then oMenu.nProgrammiInAvvio += 1
+         Try
+            RaiseEvent ActivatedFirst(Me, EventArgs.Empty)
+         Finally
+            If oMenu IsNot Nothing Then oMenu.nProgrammiInAvvio -= 1
+         End Try
       End If
    End Sub
 

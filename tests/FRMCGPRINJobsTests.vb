@@ -286,11 +286,6 @@ Public Class FRMCGPRINJobsTests
       Assert.Equal({"SytaVan.FRMCGDSDI", "DEMO"}, {f.Programma, f.Ditta})
       f = StandIn(Sub() frm.tlbLiqui_ItemClick(frm.tlbLiqui, Nothing))
       Assert.Equal({"BSCGLIQI.CLSCGLIQI", "Liquidazione IVA", "strParam = DEMO;2026;3"}, {f.Programma, f.Caption, f.Parametri(0)})
-      ' changing company checks the licence again
-      oMenu.Moduli = 0
-      frm.tlbCambioDitta_ItemClick(frm.tlbCambioDitta, Nothing)
-      Assert.Contains(oApp.Messages, Function(m) m.Contains("non abilitato"))
-      Assert.False(frm.Visible)
    End Sub
 
    <Fact>

@@ -37,4 +37,33 @@ Public Class FrameworkJobsTests
       Assert.Contains("oParam.strPar1 = 11000001", f.Parametri)
       Assert.Contains("oParam.strPar2 = MODIFICA", f.Parametri)
    End Sub
+
+   ''' <summary>Strumenti › Cambio ditta, picking strDitta in the window of the companies.</summary>
+   Private Sub CambiaDitta(ByVal frm As FRMCGPRIN, ByVal strDitta As String)
+      AlProssimo(Of FRMZOOM)(Sub(f)
+                                f.Seleziona(strDitta)
+                                f.cmdOk.PerformClick()
+                             End Sub)
+      frm.tlbCambioDitta_ItemClick(frm.tlbCambioDitta, Nothing)
+   End Sub
+
+   ''' <summary>Cambio ditta: the company picked is read, and an entry is made on it; a company the licence refuses is not taken.</summary>
+   <Fact>
+   Public Sub CambioDitta_LeggeLaDittaSceltaSeLaLicenzaLaAbilita()
+      Dim frm As FRMCGPRIN = ApriForm()
+      Assert.True(frm.tlbCambioDitta.Visible)
+      CambiaDitta(frm, "DEMO2")
+      Assert.Equal("DEMO2", frm.DittaCorrente)
+      Assert.Equal("DEMO2 - Demo Due Snc", frm.lbDitta.Text)
+      Assert.EndsWith("Ditta: DEMO2", frm.Text)
+      Nuova(frm, 40)
+      Assert.Equal("Versamento in banca", frm.lbCausale.Text)
+      Assert.Equal(1, CInt(oApp.DbScalar("SELECT COUNT(*) FROM TABREGB WHERE codditt = 'DEMO2'")))
+      frm.tlbRipristina_ItemClick(frm.tlbRipristina, Nothing)
+      Assert.True(frm.tlbCambioDitta.Enabled)
+      oMenu.Moduli = 0
+      CambiaDitta(frm, "DEMO")
+      Assert.Equal("DEMO2", frm.DittaCorrente)
+      Assert.StartsWith("Programma BNCGPRIN non abilitato per la ditta 'DEMO'", oApp.Messages.Last)
+   End Sub
 End Class
