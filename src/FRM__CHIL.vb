@@ -3,7 +3,7 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Base form of every program of the suite: company and menu objects, first activation, Enter as Tab, zoom (F5)
-''' hand-off, data binding of the NTS controls and the hooks of the customisation layer.
+''' hand-off, the record's context menu, help (F1), data binding of the NTS controls and the hooks of the customisation layer.
 ''' </summary>
 Public Class FRM__CHIL
    Inherits Form
@@ -138,6 +138,11 @@ Public Class FRM__CHIL
    Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
       bNotEmulateTabNow = False
       MyBase.OnKeyDown(e)
+      ' F1 shows the help: Mono raises HelpRequested on the focused control alone, the key reaches the form.
+      If Not e.Handled AndAlso e.KeyData = Keys.F1 Then
+         e.Handled = True
+         NTSGuida()
+      End If
       If e.Handled OrElse e.KeyCode <> Keys.Enter OrElse e.Modifiers <> Keys.None Then Return
       If Not bEnterComeTab OrElse bNotEmulateTabNow Then Return
       Dim ctrl As Control = NTSFindControlFocused(Me)
@@ -146,6 +151,20 @@ Public Class FRM__CHIL
       e.Handled = True
       e.SuppressKeyPress = True
       SelectNextControl(ctrl, True, True, True, True)
+   End Sub
+
+   ''' <summary>
+   ''' Opens the help window with the program's page, Help\(program).txt beside the program; a program with no page
+   ''' says so.
+   ''' </summary>
+   Private Sub NTSGuida()
+      Dim strProgramma As String = [GetType]().Name
+      Dim strFile As String = IO.Path.Combine(oApp.ServerDir, "Help", strProgramma & ".txt")
+      If Not IO.File.Exists(strFile) Then
+         oApp.MsgBoxInfo("Nessuna guida disponibile per il programma " & strProgramma & ".")
+         Return
+      End If
+      NTSBigBox(IO.File.ReadAllText(strFile), "Guida - " & strProgramma, 0, True, False, False)
    End Sub
 
    ' Closing validates the focused field only (Mono validates every field of the form, hidden ones too).

@@ -66,4 +66,18 @@ Public Class FrameworkJobsTests
       Assert.Equal("DEMO2", frm.DittaCorrente)
       Assert.StartsWith("Programma BNCGPRIN non abilitato per la ditta 'DEMO'", oApp.Messages.Last)
    End Sub
+
+   ''' <summary>F1 on a field opens the help window with the program's page.</summary>
+   <Fact>
+   Public Sub F1_ApreLaGuidaDelProgramma()
+      Dim frm As FRMCGPRIN = ApriForm()
+      frm.edDatreg.Focus()
+      Dim ctrl As Control = frm.edDatreg.Controls.OfType(Of TextBox).First
+      Dim msg As Message = Message.Create(ctrl.Handle, &H100, New IntPtr(Keys.F1), IntPtr.Zero)
+      GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctrl, {msg})
+      Dim f As Form = Application.OpenForms.Cast(Of Form).Single(Function(x) x.Text = "Guida - FRMCGPRIN")
+      Dim strTesto As String = f.Controls.OfType(Of TextBox).Single.Text
+      Assert.StartsWith("GESTIONE PRIMA NOTA", strTesto)
+      Assert.Contains("- Cambio ditta (Ctrl+D)", strTesto)
+   End Sub
 End Class
