@@ -47,9 +47,9 @@ Public Class CLE__MENU
    ''' <summary>
    ''' Makes strDitta the company of the program strBn after checking that the company exists and is licensed for
    ''' the modules the program requires; refused, it says why and returns "". Called again for a program it has
-   ''' started, after that program's start (its Cambio ditta item), it lets the user pick the company and checks it the same way; cancelled or
-   ''' refused, the current company stays. This program keeps no user rights: the user counts as supervisor, and
-   ''' bRet tells that there is another company to switch to.
+   ''' started, after that program's start (its Cambio ditta item), it lets the user pick the company and checks it
+   ''' the same way; cancelled or refused, the current company stays. This program keeps no user rights: the user
+   ''' counts as supervisor, and bRet tells that there is another company to switch to.
    ''' </summary>
    Public Overridable Function CambioDitta(ByVal oParam As CLE__CLDP, ByVal strDitta As String, ByVal strBn As String, ByVal strX As String,
                                            ByRef Moduli As Integer, ByRef ModuliExt As Integer, ByRef ModuliSup As Integer,
