@@ -3,7 +3,7 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Base form of every program of the suite: company and menu objects, first activation, Enter as Tab, zoom (F5)
-''' hand-off, data binding of the NTS controls and the hooks of the customisation layer.
+''' hand-off, the record's context menu, help (F1), data binding of the NTS controls and the hooks of the customisation layer.
 ''' </summary>
 Public Class FRM__CHIL
    Inherits Form
@@ -61,8 +61,50 @@ Public Class FRM__CHIL
          If TypeOf ctrl Is DevExpress.XtraEditors.ButtonEdit AndAlso ctrl.GetType.GetProperty("NTSZoomTable") IsNot Nothing Then
             AddHandler CType(ctrl, DevExpress.XtraEditors.ButtonEdit).ButtonClick, AddressOf NTSEditorButtonClick
          End If
+         NTSSetMenuZoomGest(ctrl)
       Next
    End Sub
+
+   ''' <summary>
+   ''' Context menu of a field, or of a grid's columns, whose record the form opens (NTSZoomGest handled): "Apri" raises
+   ''' NTSZoomGest with TipoEvento "OPEN" (read-only), "Modifica" with "" (for editing). A right click on a grid focuses its cell first.
+   ''' </summary>
+   Private Sub NTSSetMenuZoomGest(ByVal ctrl As Control)
+      Dim grv As NTSGridView = TryCast(TryCast(ctrl, NTSGrid)?.MainView, NTSGridView)
+      If grv Is Nothing Then
+         If Not TypeOf ctrl Is NTSTextBox OrElse Not CType(ctrl, NTSTextBox).NTSHasZoomGest Then Return
+      ElseIf Not grv.Columns.OfType(Of NTSGridColumn).Any(Function(c) c.NTSHasZoomGest) Then
+         Return
+      End If
+      Dim cms As New ContextMenuStrip
+      For Each strTipo As String In {"OPEN", ""}
+         Dim strEvento As String = strTipo
+         cms.Items.Add(If(strEvento = "OPEN", "Apri", "Modifica"), Nothing,
+                       Sub()
+                          Dim oTarget As Object = NTSZoomGestTarget(ctrl)
+                          If oTarget IsNot Nothing Then oTarget.NTSRaiseZoomGest(New NTSEventArgs(strEvento, ""))
+                       End Sub)
+      Next
+      AddHandler cms.Opening, Sub(s, e) e.Cancel = NTSZoomGestTarget(ctrl) Is Nothing
+      ctrl.ContextMenuStrip = cms
+      ' The inner text box and grid take the right click: they show this menu instead of their own.
+      For Each c As Control In ctrl.Controls
+         c.ContextMenu = Nothing
+         c.ContextMenuStrip = cms
+         Dim dgv As DataGridView = TryCast(c, DataGridView)
+         If dgv IsNot Nothing Then
+            AddHandler dgv.CellMouseDown, Sub(s, e) If e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then dgv.CurrentCell = dgv(e.ColumnIndex, e.RowIndex)
+         End If
+      Next
+   End Sub
+
+   ''' <summary>The field, or the focused grid column, whose NTSZoomGest the context menu raises (Nothing when it has none).</summary>
+   Private Function NTSZoomGestTarget(ByVal ctrl As Control) As Object
+      Dim grv As NTSGridView = TryCast(TryCast(ctrl, NTSGrid)?.MainView, NTSGridView)
+      If grv Is Nothing Then Return ctrl
+      Dim col As NTSGridColumn = TryCast(grv.FocusedColumn, NTSGridColumn)
+      Return If(col IsNot Nothing AndAlso col.NTSHasZoomGest, col, Nothing)
+   End Function
 
    Private Sub NTSEditorButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs)
       CType(sender, Control).Focus()
@@ -83,13 +125,24 @@ Public Class FRM__CHIL
    Private Sub NTSActivatedFirst()
       If Not bActivatedFirst Then
          bActivatedFirst = True
-         RaiseEvent ActivatedFirst(Me, EventArgs.Empty)
+         ' The first activation is the start of the program: meanwhile CLE__MENU.CambioDitta keeps the company handed.
+         If oMenu IsNot Nothing Then oMenu.nProgrammiInAvvio += 1
+         Try
+            RaiseEvent ActivatedFirst(Me, EventArgs.Empty)
+         Finally
+            If oMenu IsNot Nothing Then oMenu.nProgrammiInAvvio -= 1
+         End Try
       End If
    End Sub
 
    Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
       bNotEmulateTabNow = False
       MyBase.OnKeyDown(e)
+      ' F1 shows the help: Mono raises HelpRequested on the focused control alone, the key reaches the form.
+      If Not e.Handled AndAlso e.KeyData = Keys.F1 Then
+         e.Handled = True
+         NTSGuida()
+      End If
       If e.Handled OrElse e.KeyCode <> Keys.Enter OrElse e.Modifiers <> Keys.None Then Return
       If Not bEnterComeTab OrElse bNotEmulateTabNow Then Return
       Dim ctrl As Control = NTSFindControlFocused(Me)
@@ -98,6 +151,20 @@ Public Class FRM__CHIL
       e.Handled = True
       e.SuppressKeyPress = True
       SelectNextControl(ctrl, True, True, True, True)
+   End Sub
+
+   ''' <summary>
+   ''' Opens the help window with the program's page, Help\(program).txt beside the program; a program with no page
+   ''' says so.
+   ''' </summary>
+   Private Sub NTSGuida()
+      Dim strProgramma As String = [GetType]().Name
+      Dim strFile As String = IO.Path.Combine(oApp.ServerDir, "Help", strProgramma & ".txt")
+      If Not IO.File.Exists(strFile) Then
+         oApp.MsgBoxInfo("Nessuna guida disponibile per il programma " & strProgramma & ".")
+         Return
+      End If
+      NTSBigBox(IO.File.ReadAllText(strFile), "Guida - " & strProgramma, 0, True, False, False)
    End Sub
 
    ' Closing validates the focused field only (Mono validates every field of the form, hidden ones too).
