@@ -5,7 +5,6 @@ Imports DevExpress.XtraGrid.Views.Base
 Public Class CespitiTests
    Inherits TestBase
 
-   Private Const DATREG As String = "10/03/2026"
    Private Const MSG_CESPITI As String = "prevede una gestione dei cespiti"
 
    ''' <summary>A new registration of causale nCausale with its document; the fixed-asset module (256) is granted too.</summary>

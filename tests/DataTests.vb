@@ -5,7 +5,7 @@ Public Class DataTests
    Inherits TestBase
 
    ''' <summary>Opens a lookup, hands its window to pick (rows listed, code to choose or Nothing to cancel).</summary>
-   Private Function Zoom(ByVal apri As Action, ByVal strScelta As String) As List(Of String)
+   Private Overloads Function Zoom(ByVal apri As Action, ByVal strScelta As String) As List(Of String)
       Dim codici As New List(Of String)
       AlProssimo(Of FRMZOOM)(Sub(z)
                                 For Each r As DataGridViewRow In z.grZoom.Rows

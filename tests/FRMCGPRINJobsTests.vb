@@ -4,15 +4,6 @@ Imports SytaVan.Stubs
 Public Class FRMCGPRINJobsTests
    Inherits TestBase
 
-   Private Const DATREG As String = "10/03/2026"
-
-   Private Function ApriForm() As FRMCGPRIN
-      oMenu.Moduli = oMenu.Moduli Or 1 : oMenu.ModuliExt = 1024
-      Dim frm As FRMCGPRIN = Apri(Of FRMCGPRIN)()
-      frm.edDatreg.Text = DATREG
-      Return frm
-   End Function
-
    ''' <summary>Types account (0 = the one the causale proposes) and amount on the focused journal row, then goes to the grid's new row.</summary>
    Private Shared Function Digita(ByVal frm As FRMCGPRIN, ByVal nConto As Integer, ByVal col As NTSGridColumn, ByVal dImporto As Decimal) As DataRow
       Dim grv As NTSGridView = frm.grvContr
@@ -58,19 +49,6 @@ Public Class FRMCGPRINJobsTests
 
    Private Function Righe(ByVal nNumreg As Integer) As DataTable
       Return oApp.DbQuery("SELECT * FROM PRINOT WHERE codditt = 'DEMO' AND pn_numreg = @p0 ORDER BY pn_riga", nNumreg)
-   End Function
-
-   ''' <summary>Runs azione (an F5) and picks strCodice in the lookup window that opens; returns the codes the window listed.</summary>
-   Private Function Zoom(ByVal strCodice As String, ByVal azione As Action) As List(Of String)
-      Dim lCodici As List(Of String) = Nothing
-      AlProssimo(Of FRMZOOM)(Sub(f)
-                                lCodici = f.grZoom.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value.ToString).ToList
-                                f.Seleziona(strCodice)
-                                f.cmdOk.PerformClick()
-                             End Sub)
-      azione()
-      Assert.NotNull(lCodici)
-      Return lCodici
    End Function
 
    <Fact>

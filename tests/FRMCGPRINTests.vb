@@ -2,15 +2,6 @@
 Public Class FRMCGPRINTests
    Inherits TestBase
 
-   Private Const DATREG As String = "10/03/2026"
-
-   Private Function ApriForm() As FRMCGPRIN
-      oMenu.Moduli = 1 : oMenu.ModuliExt = 1024
-      Dim frm As FRMCGPRIN = Apri(Of FRMCGPRIN)()
-      frm.edDatreg.Text = DATREG
-      Return frm
-   End Function
-
    ''' <summary>Header of a VAT document: number, date, account, total.</summary>
    Private Shared Sub Documento(ByVal frm As FRMCGPRIN, ByVal nNumdoc As Integer, ByVal nConto As Integer, ByVal dTotale As Decimal)
       Valida(frm.edNumdoc, nNumdoc.ToString, AddressOf frm.edNumdoc_Validated)

@@ -4,13 +4,6 @@ Imports SytaVan.Stubs
 Public Class FrameworkJobsTests
    Inherits TestBase
 
-   Private Function ApriForm() As FRMCGPRIN
-      oMenu.Moduli = 1 : oMenu.ModuliExt = 1024
-      Dim frm As FRMCGPRIN = Apri(Of FRMCGPRIN)()
-      frm.edDatreg.Text = "10/03/2026"
-      Return frm
-   End Function
-
    ''' <summary>Clicks the item strVoce of the context menu of ctrl and returns the window the hand-off opened.</summary>
    Private Function Menu(ByVal ctrl As Control, ByVal strVoce As String) As FRMSTANDIN
       Dim f As FRMSTANDIN = Nothing

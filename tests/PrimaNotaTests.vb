@@ -4,15 +4,6 @@ Imports SytaVan.Stubs
 Public Class PrimaNotaTests
    Inherits TestBase
 
-   Private Const DATREG As String = "10/03/2026"
-
-   Private Function ApriForm() As FRMCGPRIN
-      oMenu.Moduli = 1 Or 1048576 : oMenu.ModuliExt = 1024
-      Dim frm As FRMCGPRIN = Apri(Of FRMCGPRIN)()
-      frm.edDatreg.Text = DATREG
-      Return frm
-   End Function
-
    ''' <summary>Account (0 = the proposed one) and amount typed on the focused journal row, then Enter to the grid's new row.</summary>
    Private Shared Sub Digita(ByVal frm As FRMCGPRIN, ByVal nConto As Integer, ByVal col As NTSGridColumn, ByVal dImporto As Decimal)
       frm.grContr.Focus()
@@ -52,22 +43,9 @@ Public Class PrimaNotaTests
       Next
    End Sub
 
-   ''' <summary>Runs azione and picks strCodice in the lookup window that opens; returns the codes it listed.</summary>
-   Private Function Zoom(ByVal strCodice As String, ByVal azione As Action) As List(Of String)
-      Dim lCodici As List(Of String) = Nothing
-      AlProssimo(Of FRMZOOM)(Sub(f)
-                                lCodici = f.grZoom.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value.ToString).ToList
-                                f.Seleziona(strCodice)
-                                f.cmdOk.PerformClick()
-                             End Sub)
-      azione()
-      Assert.NotNull(lCodici)
-      Return lCodici
-   End Function
-
    <Fact>
    Public Sub RigheSenzaImporto_NonSalvate_RegistrazioneSenzaRigheRifiutata()
-      Dim frm As FRMCGPRIN = ApriForm()
+      Dim frm As FRMCGPRIN = ApriForm(1 Or 1048576)
       Dim nNumreg As Integer = Fattura(frm, 1, 11000002, 200D)
       Digita(frm, 0, frm.pn_avere, 200D)
       frm.tlbSalva_ItemClick(frm.tlbSalva, Nothing)
@@ -83,7 +61,7 @@ Public Class PrimaNotaTests
    Public Sub CompensaAcconti_DallaRigaVuota_SenzaErrori()
       Registra("01/02/2026", 900, 2, 11000001, "A", 61D, 87, 40000001, "D", 61D, 0)
       Registra("02/02/2026", 901, 9999, 11000001, "A", 100D, 88, 10200001, "D", 100D, 0)
-      Dim frm As FRMCGPRIN = ApriForm()
+      Dim frm As FRMCGPRIN = ApriForm(1 Or 1048576)
       Fattura(frm, 1, 11000001, 200D)
       Digita(frm, 0, frm.pn_avere, 200D)
       AlProssimo(Of FRMCGHLSC)(Sub(f)
@@ -101,7 +79,7 @@ Public Class PrimaNotaTests
    <Fact>
    Public Sub Apri_LaTestataMostraLaDataDellaRegistrazione()
       Registra("10/06/2026", 3, 40, 10200001, "D", 50D, 0, 10100001, "A", 50D, 0)
-      Dim frm As FRMCGPRIN = ApriForm()
+      Dim frm As FRMCGPRIN = ApriForm(1 Or 1048576)
       frm.edDatreg.Text = "20/06/2026"
       frm.edNumreg.Text = "3"
       frm.tlbApri_ItemClick(frm.tlbApri, Nothing)
@@ -115,7 +93,7 @@ Public Class PrimaNotaTests
       Registra("01/02/2026", 902, 1, 11000001, "D", 110D, 1, 40000001, "A", 100D, 0, 24000001, "A", 10D, 0)
       oApp.DbExec("INSERT INTO MOVIVA (codditt, mi_datreg, mi_numreg, mi_riga, mi_codiva) VALUES ('DEMO', '2026-02-01 00:00:00', 901, 1, 4), " &
                   "('DEMO', '2026-02-01 00:00:00', 901, 2, 22), ('DEMO', '2026-02-01 00:00:00', 902, 1, 10)")
-      Dim frm As FRMCGPRIN = ApriForm()
+      Dim frm As FRMCGPRIN = ApriForm(1 Or 1048576)
       Fattura(frm, 11, 20000001, 100D)
       frm.grIva.Focus()
       frm.grvIva.FocusedColumn = frm.MI_CODIVA
@@ -128,7 +106,7 @@ Public Class PrimaNotaTests
 
    <Fact>
    Public Sub FatturaConRitenuta_LaRigaFornitoreHaIlTipoMovimentoDellaCausale()
-      Dim frm As FRMCGPRIN = ApriForm()
+      Dim frm As FRMCGPRIN = ApriForm(1 Or 1048576)
       Dim nNumreg As Integer = Fattura(frm, 21, 20000032, 1000D)
       AlProssimo(Of FRMCGPEFT)(Sub(d) d.cmdOk.PerformClick())
       Digita(frm, 30000002, frm.pn_dare, 1000D)
@@ -143,7 +121,7 @@ Public Class PrimaNotaTests
       oApp.DbExec("INSERT INTO SCADEN (codditt, sc_conto, sc_annpar, sc_numpar, sc_numrata, sc_datsca, sc_importo) VALUES ('DEMO', 11000001, 2026, 15, 1, '2026-04-09 00:00:00', 610)")
       Dim strFile As String = IO.Path.Combine(strDir, "BancoPosta.txt")
       IO.File.WriteAllLines(strFile, {"0000123456782604158960000061000202600000001500141", "0000123456782604158960000061000202600000001500949"})
-      Dim frm As FRMCGPRIN = ApriForm()
+      Dim frm As FRMCGPRIN = ApriForm(1 Or 1048576)
       Nuova(frm, 30)
       frm.grContr.Focus()
       AlProssimo(Of FRMCGFILE)(Sub(f)

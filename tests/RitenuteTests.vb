@@ -4,7 +4,6 @@ Imports DevExpress.XtraGrid
 Public Class RitenuteTests
    Inherits TestBase
 
-   Private Const DATREG As String = "10/03/2026"
    Private Const MOD_RITENUTE As Integer = 1048576
 
    Private errDialogo As Exception
@@ -24,13 +23,6 @@ Public Class RitenuteTests
    Private Sub Verifica()
       If errDialogo IsNot Nothing Then Throw New Exception("Nel dialogo: " & errDialogo.Message, errDialogo)
    End Sub
-
-   Private Function ApriForm(Optional ByVal nModuliExt As Integer = 1024) As FRMCGPRIN
-      oMenu.Moduli = 1 Or MOD_RITENUTE : oMenu.ModuliExt = nModuliExt
-      Dim frm As FRMCGPRIN = Apri(Of FRMCGPRIN)()
-      frm.edDatreg.Text = DATREG
-      Return frm
-   End Function
 
    ''' <summary>A VAT document of taxable amount dImponib at 22%: header, VAT row, then the VAT grid is left (where the dialogs of the area open).</summary>
    Private Shared Sub Fattura(ByVal frm As FRMCGPRIN, ByVal nCausale As Integer, ByVal nConto As Integer, ByVal dImponib As Decimal)
@@ -125,7 +117,7 @@ Public Class RitenuteTests
 
    <Fact>
    Public Sub FatturaConRitenuta_SalvaRiapreECancella()
-      Dim frm As FRMCGPRIN = ApriForm()
+      Dim frm As FRMCGPRIN = ApriForm(1 Or MOD_RITENUTE)
       Dim nNumreg As Integer = FatturaProfessionista(frm)
       Dim dr As DataRow = Db("SELECT * FROM RITENUT WHERE rt_numreg = @p0", nNumreg)
       Assert.Equal(200D, CDec(dr!rt_ritenut))
@@ -145,7 +137,7 @@ Public Class RitenuteTests
 
    <Fact>
    Public Sub RicalcolaTotali_UnaAliquotaCambiataEIlControlloAllaChiusura()
-      Dim frm As FRMCGPRIN = ApriForm()
+      Dim frm As FRMCGPRIN = ApriForm(1 Or MOD_RITENUTE)
       AlDialogo(Of FRMCGPEFT)(Sub(f)
                                   Scrivi(f.edPerrite, "30")
                                   Assert.Equal(200D, CDec(f.edRitenut.Text))
@@ -171,7 +163,7 @@ Public Class RitenuteTests
 
    <Fact>
    Public Sub CausaleRitenuta_F5ProponeAliquoteETributo()
-      Dim frm As FRMCGPRIN = ApriForm()
+      Dim frm As FRMCGPRIN = ApriForm(1 Or MOD_RITENUTE)
       AlDialogo(Of FRMCGPEFT)(Sub(f)
                                   AlDialogo(Of FRMZOOM)(Sub(z)
                                                             Assert.Equal(3, z.grZoom.Rows.Count)
@@ -197,7 +189,7 @@ Public Class RitenuteTests
 
    <Fact>
    Public Sub FornitoreSenzaPercipiente_OffreLAnagraficaEChiedeLaCausale()
-      Dim frm As FRMCGPRIN = ApriForm()
+      Dim frm As FRMCGPRIN = ApriForm(1 Or MOD_RITENUTE)
       Dim strParam As String = ""
       AlDialogo(Of SytaVan.Stubs.FRMSTANDIN)(Sub(f) strParam = f.Programma & " " & String.Join(" ", f.Parametri))
       AlDialogo(Of FRMCGPEFT)(Sub(f)
@@ -217,7 +209,7 @@ Public Class RitenuteTests
 
    <Fact>
    Public Sub PagamentoFattura_SceglieLaRitenutaESalvaIlPagamento()
-      Dim frm As FRMCGPRIN = ApriForm()
+      Dim frm As FRMCGPRIN = ApriForm(1 Or MOD_RITENUTE)
       Dim nFattura As Integer = FatturaProfessionista(frm)
       Dim strRitPagata As String = ""
       AlDialogo(Of FRMCGHPRF)(Sub(f)
@@ -260,7 +252,7 @@ Public Class RitenuteTests
 
    <Fact>
    Public Sub J20_IlPercipienteDelContoAlProgrammaRitenute()
-      Dim frm As FRMCGPRIN = ApriForm(1024 Or 512)
+      Dim frm As FRMCGPRIN = ApriForm(1 Or MOD_RITENUTE, 1024 Or 512)
       AlDialogo(Of FRMCGPEFT)(Sub(f) f.cmdOk.PerformClick())
       Fattura(frm, 21, 20000031, 1000D)
       Verifica()
@@ -277,7 +269,7 @@ Public Class RitenuteTests
    <Fact>
    Public Sub Professionista_IncassoCollegatoAllaFattura()
       oApp.DbExec("UPDATE TABANAZ SET tb_profess = 'S'")
-      Dim frm As FRMCGPRIN = ApriForm()
+      Dim frm As FRMCGPRIN = ApriForm(1 Or MOD_RITENUTE)
       AlDialogo(Of FRMCGPRFT)(Sub(f)
                                   Assert.Equal("Fattura emessa a cliente", f.lbTipork.Text)
                                   Assert.Equal(1000D, CDec(f.edCompenso.Text))
@@ -325,7 +317,7 @@ Public Class RitenuteTests
 
    <Fact>
    Public Sub IvaDifferita_LIncassoSaldaLaFattura()
-      Dim frm As FRMCGPRIN = ApriForm()
+      Dim frm As FRMCGPRIN = ApriForm(1 Or MOD_RITENUTE)
       Fattura(frm, 5, 11000031, 1000D)
       Verifica()
       Contropartita(frm, 0, 1000D)

@@ -4,16 +4,8 @@ Imports SytaVan.Stubs
 Public Class ScadenzeTests
    Inherits TestBase
 
-   Private Const DATREG As String = "10/03/2026"
    Private Const CLIENTE As Integer = 11000001
    Private Const BANCA As Integer = 10200001
-
-   Private Function ApriForm() As FRMCGPRIN
-      oMenu.Moduli = 1 : oMenu.ModuliExt = 1024
-      Dim frm As FRMCGPRIN = Apri(Of FRMCGPRIN)()
-      frm.edDatreg.Text = DATREG
-      Return frm
-   End Function
 
    ''' <summary>A journal row as the grid adds it (causale sequence), with account and amounts; the grid is focused on it.</summary>
    Private Shared Function Riga(ByVal frm As FRMCGPRIN, ByVal nConto As Integer, ByVal dDare As Decimal, ByVal dAvere As Decimal) As DataRow

@@ -4,15 +4,6 @@ Imports System.Drawing
 Public Class SchermiTests
    Inherits TestBase
 
-   Private Const DATREG As String = "10/03/2026"
-
-   Private Function ApriForm() As FRMCGPRIN
-      oMenu.Moduli = oMenu.Moduli Or 1 : oMenu.ModuliExt = 1024
-      Dim frm As FRMCGPRIN = Apri(Of FRMCGPRIN)()
-      frm.edDatreg.Text = DATREG
-      Return frm
-   End Function
-
    ''' <summary>Pixels of rc (client coordinates of ctrl) that differ from its first one: what is drawn on the background.</summary>
    Private Shared Function Inchiostro(ByVal ctrl As Control, ByVal rc As Rectangle) As Integer
       Using bmp As New Bitmap(ctrl.Width, ctrl.Height)

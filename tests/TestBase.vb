@@ -99,6 +99,29 @@ Public MustInherit Class TestBase
       tmr.Start()
    End Sub
 
+   Protected Const DATREG As String = "10/03/2026"
+
+   ''' <summary>FRMCGPRIN opened behind the licence (general accounting and the modules nModuli, nModuliExt) on DATREG.</summary>
+   Protected Function ApriForm(Optional ByVal nModuli As Integer = 1, Optional ByVal nModuliExt As Integer = 1024) As FRMCGPRIN
+      oMenu.Moduli = oMenu.Moduli Or nModuli : oMenu.ModuliExt = nModuliExt
+      Dim frm As FRMCGPRIN = Apri(Of FRMCGPRIN)()
+      frm.edDatreg.Text = DATREG
+      Return frm
+   End Function
+
+   ''' <summary>Runs azione (an F5, a lookup item) and picks strCodice in the lookup window that opens; returns the codes the window listed.</summary>
+   Protected Function Zoom(ByVal strCodice As String, ByVal azione As Action) As List(Of String)
+      Dim lCodici As List(Of String) = Nothing
+      AlProssimo(Of FRMZOOM)(Sub(f)
+                                lCodici = f.grZoom.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value.ToString).ToList
+                                f.Seleziona(strCodice)
+                                f.cmdOk.PerformClick()
+                             End Sub)
+      azione()
+      Assert.NotNull(lCodici)
+      Return lCodici
+   End Function
+
    ''' <summary>A header field typed and left: its text, then the form's Validated handler.</summary>
    Protected Shared Sub Valida(ByVal ed As Control, ByVal strText As String, ByVal handler As Action(Of Object, EventArgs))
       Dim edInner As Control = If(TypeOf ed Is DevExpress.XtraEditors.TextEdit, ed.Controls.OfType(Of TextBox).First(), ed)
