@@ -22,19 +22,6 @@ Public Class FRMCGPRINTests
       Return dr
    End Function
 
-   ''' <summary>A journal row added to the grid's table as a new grid row gets it (from the causale sequence), with account and amount.</summary>
-   Private Shared Function Riga(ByVal frm As FRMCGPRIN, ByVal nConto As Integer, ByVal dDare As Decimal, ByVal dAvere As Decimal) As DataRow
-      Dim dt As DataTable = frm.dsPrin.Tables("PRINOT")
-      Dim dr As DataRow = dt.NewRow
-      dt.Rows.Add(dr)
-      frm.oClePrin.CompilaRigaDaCaucset(False, dr)
-      If nConto <> 0 Then dr!pn_conto = nConto
-      If dDare <> 0 Then dr!pn_dare = dDare
-      If dAvere <> 0 Then dr!pn_avere = dAvere
-      frm.grvContr_NTSRowUpdated(frm.grvContr, Nothing)
-      Return dr
-   End Function
-
    Private Function Righe(ByVal nNumreg As Integer) As DataTable
       Return oApp.DbQuery("SELECT * FROM PRINOT WHERE codditt = 'DEMO' AND pn_numreg = @p0 ORDER BY pn_riga", nNumreg)
    End Function

@@ -7,21 +7,6 @@ Public Class ScadenzeTests
    Private Const CLIENTE As Integer = 11000001
    Private Const BANCA As Integer = 10200001
 
-   ''' <summary>A journal row as the grid adds it (causale sequence), with account and amounts; the grid is focused on it.</summary>
-   Private Shared Function Riga(ByVal frm As FRMCGPRIN, ByVal nConto As Integer, ByVal dDare As Decimal, ByVal dAvere As Decimal) As DataRow
-      Dim dt As DataTable = frm.dsPrin.Tables("PRINOT")
-      Dim dr As DataRow = dt.NewRow
-      dt.Rows.Add(dr)
-      frm.oClePrin.CompilaRigaDaCaucset(False, dr)
-      If nConto <> 0 Then dr!pn_conto = nConto
-      If dDare <> 0 Then dr!pn_dare = dDare
-      If dAvere <> 0 Then dr!pn_avere = dAvere
-      frm.grvContr_NTSRowUpdated(frm.grvContr, Nothing)
-      frm.grContr.Focus()
-      frm.grvContr.FocusedRowHandle = frm.dsPrin.Tables("PRINOT").Select("pn_riga > 0").ToList.IndexOf(dr)
-      Return dr
-   End Function
-
    ''' <summary>Sales invoice nNumdoc (open item 2026/nNumdoc) of 1220 (1000 + VAT 22%) to CLIENTE, who pays by bank transfer at 30/60 days; saved when bSalva.</summary>
    Private Function Fattura(ByVal frm As FRMCGPRIN, ByVal nNumdoc As Integer, Optional ByVal bSalva As Boolean = True) As Integer
       Nuova(frm, 1)

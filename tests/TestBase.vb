@@ -122,6 +122,21 @@ Public MustInherit Class TestBase
       Return lCodici
    End Function
 
+   ''' <summary>A journal row as the grid adds it (causale sequence), with account and amounts; the grid is focused on it.</summary>
+   Protected Shared Function Riga(ByVal frm As FRMCGPRIN, ByVal nConto As Integer, ByVal dDare As Decimal, ByVal dAvere As Decimal) As DataRow
+      Dim dt As DataTable = frm.dsPrin.Tables("PRINOT")
+      Dim dr As DataRow = dt.NewRow
+      dt.Rows.Add(dr)
+      frm.oClePrin.CompilaRigaDaCaucset(False, dr)
+      If nConto <> 0 Then dr!pn_conto = nConto
+      If dDare <> 0 Then dr!pn_dare = dDare
+      If dAvere <> 0 Then dr!pn_avere = dAvere
+      frm.grvContr_NTSRowUpdated(frm.grvContr, Nothing)
+      frm.grContr.Focus()
+      frm.grvContr.FocusedRowHandle = frm.dsPrin.Tables("PRINOT").Select("pn_riga > 0").ToList.IndexOf(dr)
+      Return dr
+   End Function
+
    ''' <summary>A header field typed and left: its text, then the form's Validated handler.</summary>
    Protected Shared Sub Valida(ByVal ed As Control, ByVal strText As String, ByVal handler As Action(Of Object, EventArgs))
       Dim edInner As Control = If(TypeOf ed Is DevExpress.XtraEditors.TextEdit, ed.Controls.OfType(Of TextBox).First(), ed)
