@@ -245,6 +245,8 @@ Public Class FRMZOOM
       AddHandler edFiltro.TextChanged, Sub() Filtra()
       AddHandler ckFiltro.CheckedChanged, Sub() Filtra()
       AddHandler cmdOk.Click, Sub() Conferma()
+      ' Mono sizes AllCells columns on their headers alone: the columns are fitted to the rows when shown and filtered
+      AddHandler grZoom.DataBindingComplete, Sub() grZoom.AutoResizeColumns()
       AddHandler grZoom.CellDoubleClick, Sub(s, e) If e.RowIndex >= 0 Then Conferma()
       AddHandler Shown, Sub()
                            If Not Seleziona(strCodice) AndAlso grZoom.Rows.Count > 0 Then grZoom.CurrentCell = grZoom.Rows(0).Cells(0)
@@ -268,6 +270,7 @@ Public Class FRMZOOM
          strExpr &= If(strExpr = "", "", " AND ") & "(" & String.Join(" OR ", strCols) & ")"
       End If
       dv.RowFilter = strExpr
+      grZoom.AutoResizeColumns()
    End Sub
 
    ''' <summary>Moves to the row whose code is strValore; False when it is not listed.</summary>

@@ -435,7 +435,8 @@ Namespace DevExpress.XtraEditors
          lstButtons.Clear()
          For Each eb As EditorButton In Properties.Buttons
             If Not IsButtonShown(eb) Then Continue For
-            Dim btn As New Button With {.Dock = DockStyle.Right, .Width = 18, .TabStop = False, .Tag = eb,
+            ' Mono leaves out a caption that does not fit the client area less 4 px a side: the padding gives those back
+            Dim btn As New Button With {.Dock = DockStyle.Right, .Width = 18, .TabStop = False, .Tag = eb, .Padding = New Padding(-4),
                                         .Text = If(eb.Caption <> "", eb.Caption, If(eb.Kind = ButtonPredefines.Combo, "v", "..."))}
             AddHandler btn.Click, Sub(s, e) OnButtonClick(New ButtonPressedEventArgs(CType(CType(s, Button).Tag, EditorButton)))
             lstButtons.Add(btn)

@@ -152,4 +152,32 @@ Public Class SchermiTests
       Assert.True(frm2.oClePrin.bOpen, String.Join(" | ", oApp.Messages))
       Assert.Equal(nNumreg.ToString, frm2.edNumreg.Text)
    End Sub
+
+   <Fact>
+   Public Sub ZoomDaUnNomeDigitato_LeColonneMostranoIValoriInteriAncheSvuotandoLaRicerca()
+      Dim frm As FRMCGPRIN = ApriForm()
+      Nuova(frm, 1)
+      frm.edConto.Focus()
+      frm.edConto.Text = "Rossi"
+      Dim lTagliati As New List(Of String)
+      AlProssimo(Of FRMZOOM)(Sub(f)
+                                For Each strCerca As String In {"Rossi", ""}
+                                   f.edFiltro.Text = strCerca
+                                   lTagliati.AddRange(From r In f.grZoom.Rows.Cast(Of DataGridViewRow) From c In r.Cells.Cast(Of DataGridViewCell)
+                                                      Where TextRenderer.MeasureText(CStr(c.FormattedValue), f.grZoom.Font).Width > c.OwningColumn.Width
+                                                      Select strCerca & ":" & CStr(c.FormattedValue))
+                                Next
+                                lTagliati.Add(f.grZoom.Rows.Count.ToString)
+                             End Sub)
+      frm.tlbZoom_ItemClick(frm.tlbZoom, Nothing)
+      Assert.Equal({"3"}, lTagliati)
+   End Sub
+
+   <Fact>
+   Public Sub PulsanteDiZoomDelCampo_MostraIPuntini()
+      Dim frm As FRMCGPRIN = ApriForm()
+      Nuova(frm, 1)
+      Dim btn As Button = frm.edConto.Controls.OfType(Of Button).Single
+      Assert.True(Inchiostro(btn, Rectangle.Inflate(btn.ClientRectangle, -3, -3)) > 0)
+   End Sub
 End Class
