@@ -14,26 +14,14 @@ Public Class CespitiTests
       frm.edDatreg.Text = DATREG
       frm.tlbNuovo_ItemClick(frm.tlbNuovo, Nothing)
       Valida(frm.edCausale, nCausale.ToString, AddressOf frm.edCausale_Validated)
-      Valida(frm.edNumdoc, "77", AddressOf frm.edNumdoc_Validated)
-      Valida(frm.edDatdoc, DATREG, AddressOf frm.edDatdoc_Validated)
-      Valida(frm.edConto, nConto.ToString, AddressOf frm.edConto_Validated)
-      Valida(frm.edTotdoc, dTotale.ToString, AddressOf frm.edTotdoc_Validated)
+      Documento(frm, 77, nConto, dTotale)
       Return frm
    End Function
 
    ''' <summary>A VAT row and a journal row (the next step of the causale) entered in the grids' tables.</summary>
    Private Shared Function Righe(ByVal frm As FRMCGPRIN, ByVal nCodiva As Integer, ByVal dImporto As Decimal) As DataRow
-      Dim drIva As DataRow = frm.dsPrin.Tables("MOVIVA").NewRow
-      frm.dsPrin.Tables("MOVIVA").Rows.Add(drIva)
-      drIva!mi_codiva = nCodiva
-      drIva!mi_imponib = dImporto
-      frm.grIva_Leave(frm.grIva, EventArgs.Empty)
-      Dim dr As DataRow = frm.dsPrin.Tables("PRINOT").NewRow
-      frm.dsPrin.Tables("PRINOT").Rows.Add(dr)
-      frm.oClePrin.CompilaRigaDaCaucset(False, dr)
-      dr!pn_dare = dImporto
-      frm.grvContr_NTSRowUpdated(frm.grvContr, Nothing)
-      Return dr
+      RigaIva(frm, nCodiva, dImporto)
+      Return Riga(frm, 0, dImporto, 0)
    End Function
 
    ''' <summary>Focuses the grid row of dr on column col.</summary>

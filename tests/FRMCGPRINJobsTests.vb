@@ -20,15 +20,8 @@ Public Class FRMCGPRINJobsTests
    ''' <summary>A sales invoice of 122 to nConto, typed in the header and both grids: VAT 22% on 100, revenue 100.</summary>
    Private Shared Function FatturaVendita(ByVal frm As FRMCGPRIN, ByVal nConto As Integer) As Integer
       Nuova(frm, 1)
-      Valida(frm.edNumdoc, "7", AddressOf frm.edNumdoc_Validated)
-      Valida(frm.edDatdoc, DATREG, AddressOf frm.edDatdoc_Validated)
-      Valida(frm.edConto, nConto.ToString, AddressOf frm.edConto_Validated)
-      Valida(frm.edTotdoc, "122", AddressOf frm.edTotdoc_Validated)
-      frm.grIva.Focus()
-      frm.grvIva.FocusedColumn = frm.MI_CODIVA
-      frm.grvIva.SetFocusedValue(22)
-      frm.grvIva.FocusedColumn = frm.MI_IMPONIB
-      frm.grvIva.SetFocusedValue(100D)
+      Documento(frm, 7, nConto, 122D)
+      IvaDigitata(frm, 22, 100D)
       Digita(frm, 0, frm.pn_avere, 100D)
       Return CInt(frm.edNumreg.Text)
    End Function

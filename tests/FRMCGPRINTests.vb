@@ -2,26 +2,6 @@
 Public Class FRMCGPRINTests
    Inherits TestBase
 
-   ''' <summary>Header of a VAT document: number, date, account, total.</summary>
-   Private Shared Sub Documento(ByVal frm As FRMCGPRIN, ByVal nNumdoc As Integer, ByVal nConto As Integer, ByVal dTotale As Decimal)
-      Valida(frm.edNumdoc, nNumdoc.ToString, AddressOf frm.edNumdoc_Validated)
-      Valida(frm.edDatdoc, DATREG, AddressOf frm.edDatdoc_Validated)
-      Valida(frm.edConto, nConto.ToString, AddressOf frm.edConto_Validated)
-      Valida(frm.edTotdoc, dTotale.ToString, AddressOf frm.edTotdoc_Validated)
-   End Sub
-
-   ''' <summary>A VAT row added to the grid's table, then the grid is left.</summary>
-   Private Shared Function RigaIva(ByVal frm As FRMCGPRIN, ByVal nCodiva As Integer, ByVal dImponib As Decimal) As DataRow
-      Dim dt As DataTable = frm.dsPrin.Tables("MOVIVA")
-      Dim dr As DataRow = dt.NewRow
-      dt.Rows.Add(dr)
-      dr!mi_codiva = nCodiva
-      dr!mi_imponib = dImponib
-      Assert.True(frm.oClePrin.TestPreSalvaRigaIva())
-      frm.grIva_Leave(frm.grIva, EventArgs.Empty)
-      Return dr
-   End Function
-
    Private Function Righe(ByVal nNumreg As Integer) As DataTable
       Return oApp.DbQuery("SELECT * FROM PRINOT WHERE codditt = 'DEMO' AND pn_numreg = @p0 ORDER BY pn_riga", nNumreg)
    End Function
@@ -185,11 +165,7 @@ Public Class FRMCGPRINTests
       Dim frm As FRMCGPRIN = ApriForm()
       Nuova(frm, 1)
       Documento(frm, 20, 11000002, 122D)
-      frm.grIva.Focus()
-      frm.grvIva.FocusedColumn = frm.MI_CODIVA
-      frm.grvIva.SetFocusedValue(22)
-      frm.grvIva.FocusedColumn = frm.MI_IMPONIB
-      frm.grvIva.SetFocusedValue(122D)
+      IvaDigitata(frm, 22, 122D)
       frm.NTSLastControlFocussed = frm.grIva
       frm.cmdScorporo_Click(frm.cmdScorporo, EventArgs.Empty)
       Dim dr As DataRow = frm.grvIva.NTSGetCurrentDataRow()

@@ -17,15 +17,8 @@ Public Class PrimaNotaTests
    ''' <summary>A VAT document typed in the header and the VAT grid (code 22 on dImponib); returns its number.</summary>
    Private Shared Function Fattura(ByVal frm As FRMCGPRIN, ByVal nCausale As Integer, ByVal nConto As Integer, ByVal dImponib As Decimal) As Integer
       Nuova(frm, nCausale)
-      Valida(frm.edNumdoc, "7", AddressOf frm.edNumdoc_Validated)
-      Valida(frm.edDatdoc, DATREG, AddressOf frm.edDatdoc_Validated)
-      Valida(frm.edConto, nConto.ToString, AddressOf frm.edConto_Validated)
-      Valida(frm.edTotdoc, (dImponib * 1.22D).ToString, AddressOf frm.edTotdoc_Validated)
-      frm.grIva.Focus()
-      frm.grvIva.FocusedColumn = frm.MI_CODIVA
-      frm.grvIva.SetFocusedValue(22)
-      frm.grvIva.FocusedColumn = frm.MI_IMPONIB
-      frm.grvIva.SetFocusedValue(dImponib)
+      Documento(frm, 7, nConto, dImponib * 1.22D)
+      IvaDigitata(frm, 22, dImponib)
       Return CInt(frm.edNumreg.Text)
    End Function
 

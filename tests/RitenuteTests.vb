@@ -27,27 +27,8 @@ Public Class RitenuteTests
    ''' <summary>A VAT document of taxable amount dImponib at 22%: header, VAT row, then the VAT grid is left (where the dialogs of the area open).</summary>
    Private Shared Sub Fattura(ByVal frm As FRMCGPRIN, ByVal nCausale As Integer, ByVal nConto As Integer, ByVal dImponib As Decimal)
       Nuova(frm, nCausale)
-      Valida(frm.edNumdoc, "5", AddressOf frm.edNumdoc_Validated)
-      Valida(frm.edDatdoc, DATREG, AddressOf frm.edDatdoc_Validated)
-      Valida(frm.edConto, nConto.ToString, AddressOf frm.edConto_Validated)
-      Valida(frm.edTotdoc, (dImponib * 1.22D).ToString, AddressOf frm.edTotdoc_Validated)
-      Dim dt As DataTable = frm.dsPrin.Tables("MOVIVA")
-      Dim dr As DataRow = dt.NewRow
-      dt.Rows.Add(dr)
-      dr!mi_codiva = 22
-      dr!mi_imponib = dImponib
-      frm.grIva_Leave(frm.grIva, EventArgs.Empty)
-   End Sub
-
-   ''' <summary>The next row of the causale sequence with its amount.</summary>
-   Private Shared Sub Contropartita(ByVal frm As FRMCGPRIN, ByVal dDare As Decimal, ByVal dAvere As Decimal)
-      Dim dt As DataTable = frm.dsPrin.Tables("PRINOT")
-      Dim dr As DataRow = dt.NewRow
-      dt.Rows.Add(dr)
-      frm.oClePrin.CompilaRigaDaCaucset(False, dr)
-      If dDare <> 0 Then dr!pn_dare = dDare
-      If dAvere <> 0 Then dr!pn_avere = dAvere
-      frm.grvContr_NTSRowUpdated(frm.grvContr, Nothing)
+      Documento(frm, 5, nConto, dImponib * 1.22D)
+      RigaIva(frm, 22, dImponib)
    End Sub
 
    ''' <summary>A row typed in the grid (the form proposes it from the causale): account, chronological movement, amount; then the next row.</summary>
@@ -111,7 +92,7 @@ Public Class RitenuteTests
       Fattura(frm, 21, 20000031, 1000D)
       Verifica()
       Assert.Equal(200D, f.dTotRitenut)
-      Contropartita(frm, 1000D, 0)
+      Riga(frm, 0, 1000D, 0)
       Return Salva(frm)
    End Function
 
@@ -227,8 +208,8 @@ Public Class RitenuteTests
       Verifica()
       Assert.Equal(200D, CDec(strRitPagata))
       ' (dopo i dialoghi aperti dalla prima riga la griglia sostitutiva non passa alla riga nuova: le altre righe vanno nella tabella)
-      Contropartita(frm, 0, 1020D)
-      Contropartita(frm, 0, 200D)
+      Riga(frm, 0, 0, 1020D)
+      Riga(frm, 0, 0, 200D)
       Dim nPagamento As Integer = Salva(frm)
       Dim dr As DataRow = Db("SELECT * FROM PAGCOMP WHERE rtp_numreg = @p0", nPagamento)
       Assert.Equal(1, CInt(dr!rtp_progr))
@@ -282,7 +263,7 @@ Public Class RitenuteTests
                                End Sub)
       Fattura(frm, 1, 11000001, 1000D)
       Verifica()
-      Contropartita(frm, 0, 1000D)
+      Riga(frm, 0, 0, 1000D)
       Dim nFattura As Integer = Salva(frm)
       Dim drF As DataRow = Db("SELECT * FROM PRFATT WHERE rx_numreg = @p0", nFattura)
       Assert.Equal(200D, CDec(drF!rx_ritenut))
@@ -320,7 +301,7 @@ Public Class RitenuteTests
       Dim frm As FRMCGPRIN = ApriForm(1 Or MOD_RITENUTE)
       Fattura(frm, 5, 11000031, 1000D)
       Verifica()
-      Contropartita(frm, 0, 1000D)
+      Riga(frm, 0, 0, 1000D)
       Dim nFattura As Integer = Salva(frm)
       Dim nScelte As Integer = 0
       AlDialogo(Of FRMCGHPRF)(Sub(f)

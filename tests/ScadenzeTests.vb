@@ -10,16 +10,8 @@ Public Class ScadenzeTests
    ''' <summary>Sales invoice nNumdoc (open item 2026/nNumdoc) of 1220 (1000 + VAT 22%) to CLIENTE, who pays by bank transfer at 30/60 days; saved when bSalva.</summary>
    Private Function Fattura(ByVal frm As FRMCGPRIN, ByVal nNumdoc As Integer, Optional ByVal bSalva As Boolean = True) As Integer
       Nuova(frm, 1)
-      Valida(frm.edNumdoc, nNumdoc.ToString, AddressOf frm.edNumdoc_Validated)
-      Valida(frm.edDatdoc, DATREG, AddressOf frm.edDatdoc_Validated)
-      Valida(frm.edConto, CLIENTE.ToString, AddressOf frm.edConto_Validated)
-      Valida(frm.edTotdoc, "1220", AddressOf frm.edTotdoc_Validated)
-      Dim dt As DataTable = frm.dsPrin.Tables("MOVIVA")
-      Dim drIva As DataRow = dt.NewRow
-      dt.Rows.Add(drIva)
-      drIva!mi_codiva = 22
-      drIva!mi_imponib = 1000D
-      frm.grIva_Leave(frm.grIva, EventArgs.Empty)
+      Documento(frm, nNumdoc, CLIENTE, 1220D)
+      RigaIva(frm, 22, 1000D)
       Riga(frm, 0, 0, 1000D)
       Dim nNumreg As Integer = CInt(frm.edNumreg.Text)
       If bSalva Then Salva(frm)

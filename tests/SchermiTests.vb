@@ -30,15 +30,8 @@ Public Class SchermiTests
    Public Sub RigaIvaDigitataEChiusura_NessunErrore()
       Dim frm As FRMCGPRIN = ApriForm()
       Nuova(frm, 1)
-      Valida(frm.edNumdoc, "5", AddressOf frm.edNumdoc_Validated)
-      Valida(frm.edDatdoc, DATREG, AddressOf frm.edDatdoc_Validated)
-      Valida(frm.edConto, "11000001", AddressOf frm.edConto_Validated)
-      Valida(frm.edTotdoc, "244", AddressOf frm.edTotdoc_Validated)
-      frm.grIva.Focus()
-      frm.grvIva.FocusedColumn = frm.MI_CODIVA
-      frm.grvIva.SetFocusedValue(22)
-      frm.grvIva.FocusedColumn = frm.MI_IMPONIB
-      frm.grvIva.SetFocusedValue(100D)
+      Documento(frm, 5, 11000001, 244D)
+      IvaDigitata(frm, 22, 100D)
       oApp.Answers.Enqueue(DialogResult.Yes)
       frm.tlbEsci_ItemClick(frm.tlbEsci, Nothing)
       Assert.True(frm.IsDisposed)
@@ -49,15 +42,8 @@ Public Class SchermiTests
    Public Sub RigaIvaDigitataInRegimeDelMargine_ApreIBeniUsati()
       Dim frm As FRMCGPRIN = ApriForm()
       Nuova(frm, 13)
-      Valida(frm.edNumdoc, "5", AddressOf frm.edNumdoc_Validated)
-      Valida(frm.edDatdoc, DATREG, AddressOf frm.edDatdoc_Validated)
-      Valida(frm.edConto, "20000001", AddressOf frm.edConto_Validated)
-      Valida(frm.edTotdoc, "1500", AddressOf frm.edTotdoc_Validated)
-      frm.grIva.Focus()
-      frm.grvIva.FocusedColumn = frm.MI_CODIVA
-      frm.grvIva.SetFocusedValue(8)
-      frm.grvIva.FocusedColumn = frm.MI_IMPONIB
-      frm.grvIva.SetFocusedValue(1500D)
+      Documento(frm, 5, 20000001, 1500D)
+      IvaDigitata(frm, 8, 1500D)
       Dim dImporto As Decimal = 0
       AlProssimo(Of FRMCGUSAT)(Sub(f)
                                   dImporto = CDec(f.lbImporto.Text)
@@ -79,15 +65,8 @@ Public Class SchermiTests
       oMenu.Moduli = 256
       Dim frm As FRMCGPRIN = ApriForm()
       Nuova(frm, 12)
-      Valida(frm.edNumdoc, "5", AddressOf frm.edNumdoc_Validated)
-      Valida(frm.edDatdoc, DATREG, AddressOf frm.edDatdoc_Validated)
-      Valida(frm.edConto, "20000001", AddressOf frm.edConto_Validated)
-      Valida(frm.edTotdoc, "1220", AddressOf frm.edTotdoc_Validated)
-      frm.grIva.Focus()
-      frm.grvIva.FocusedColumn = frm.MI_CODIVA
-      frm.grvIva.SetFocusedValue(22)
-      frm.grvIva.FocusedColumn = frm.MI_IMPONIB
-      frm.grvIva.SetFocusedValue(1000D)
+      Documento(frm, 5, 20000001, 1220D)
+      IvaDigitata(frm, 22, 1000D)
       frm.grContr.Focus()
       Dim lCespiti As List(Of Integer) = Nothing
       AlProssimo(Of FRMCGCEMO)(Sub(f)

@@ -151,6 +151,35 @@ Public MustInherit Class TestBase
       Valida(frm.edCausale, nCausale.ToString, AddressOf frm.edCausale_Validated)
    End Sub
 
+   ''' <summary>Header of a VAT document: number, date, account, total.</summary>
+   Protected Shared Sub Documento(ByVal frm As FRMCGPRIN, ByVal nNumdoc As Integer, ByVal nConto As Integer, ByVal dTotale As Decimal)
+      Valida(frm.edNumdoc, nNumdoc.ToString, AddressOf frm.edNumdoc_Validated)
+      Valida(frm.edDatdoc, DATREG, AddressOf frm.edDatdoc_Validated)
+      Valida(frm.edConto, nConto.ToString, AddressOf frm.edConto_Validated)
+      Valida(frm.edTotdoc, dTotale.ToString, AddressOf frm.edTotdoc_Validated)
+   End Sub
+
+   ''' <summary>A VAT row typed in the VAT grid: code, then taxable amount.</summary>
+   Protected Shared Sub IvaDigitata(ByVal frm As FRMCGPRIN, ByVal nCodiva As Integer, ByVal dImponib As Decimal)
+      frm.grIva.Focus()
+      frm.grvIva.FocusedColumn = frm.MI_CODIVA
+      frm.grvIva.SetFocusedValue(nCodiva)
+      frm.grvIva.FocusedColumn = frm.MI_IMPONIB
+      frm.grvIva.SetFocusedValue(dImponib)
+   End Sub
+
+   ''' <summary>A VAT row added to the grid's table, then the grid is left.</summary>
+   Protected Shared Function RigaIva(ByVal frm As FRMCGPRIN, ByVal nCodiva As Integer, ByVal dImponib As Decimal) As DataRow
+      Dim dt As DataTable = frm.dsPrin.Tables("MOVIVA")
+      Dim dr As DataRow = dt.NewRow
+      dt.Rows.Add(dr)
+      dr!mi_codiva = nCodiva
+      dr!mi_imponib = dImponib
+      Assert.True(frm.oClePrin.TestPreSalvaRigaIva())
+      frm.grIva_Leave(frm.grIva, EventArgs.Empty)
+      Return dr
+   End Function
+
    Public Sub Dispose() Implements IDisposable.Dispose
       For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
          frm.Close()
