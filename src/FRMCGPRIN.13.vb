@@ -110,7 +110,7 @@ Partial Public Class FRMCGPRIN
                     ' In the second pass every movement maps to lCurContiva2, so the pass produces
                     ' exactly one row.
                     If iAltraTabella = 1 Then iNum = oClePrin.lCurContiva2
-                    If nConto <> iNum Then
+                    If nConto <> iNum Or i = 0 Then
                         nConto = iNum
                         'Se cambia il conto aggiungo una riga
                         'ed incremento l'indice
@@ -260,9 +260,13 @@ Partial Public Class FRMCGPRIN
                 If oClePrin.dIvaNoDetr > 0 Then
                     rwRitorno(0)!pn_dareval = oClePrin.dIvaNoDetrVal
                     rwRitorno(0)!pn_dare = oClePrin.dIvaNoDetr
+                    rwRitorno(0)!pn_avereval = 0
+                    rwRitorno(0)!pn_avere = 0
                 Else
                     rwRitorno(0)!pn_avereval = oClePrin.dIvaNoDetrVal * -1
                     rwRitorno(0)!pn_avere = oClePrin.dIvaNoDetr * -1
+                    rwRitorno(0)!pn_dareval = 0
+                    rwRitorno(0)!pn_dare = 0
                 End If
             Else
                 'quella nuova
