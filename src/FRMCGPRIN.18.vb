@@ -266,7 +266,7 @@ Partial Public Class FRMCGPRIN
                 If Not oClePrin.Apri(edDatreg.Text, nCountRows, True, _
                                      oMenu.ModuliDittaDitt(DittaCorrente), oMenu.ModuliExtDittaDitt(DittaCorrente), _
                                      cbEscomp.SelectedValue, dsPrin, bFound, nNumreg, _
-                                     oMenu.ModuliSupDittaDitt(DittaCorrente)) Then Exit Sub
+                                     oMenu.ModuliSupDittaDitt(DittaCorrente)) Then oClePrin.bInApri = False : Me.Cursor = Cursors.Default : Exit Sub
 
                 edNumreg.Text = nCountRows.ToString
                 '-- imposta le preferenze per la nuova registrazione
@@ -274,7 +274,7 @@ Partial Public Class FRMCGPRIN
                     If nGiroAutomNewReg = -1 Then
                         tlbGiroIvaIndAutom.Checked = True
                     Else
-                        tlbGiroIvaIndAutom.Checked = True
+                        tlbGiroIvaIndAutom.Checked = False
                     End If
                 End If
             Else
@@ -288,7 +288,7 @@ Partial Public Class FRMCGPRIN
                 If Not oClePrin.Apri(edDatreg.Text, nCountRows, False, _
                                      oMenu.ModuliDittaDitt(DittaCorrente), oMenu.ModuliExtDittaDitt(DittaCorrente), _
                                      cbEscomp.SelectedValue, dsPrin, bFound, nNumreg, _
-                                     oMenu.ModuliSupDittaDitt(DittaCorrente)) Then Exit Sub
+                                     oMenu.ModuliSupDittaDitt(DittaCorrente)) Then oClePrin.bInApri = False : Me.Cursor = Cursors.Default : Exit Sub
 
                 ' The exercise returned by the lookup is mapped back onto the combo. An exercise
                 ' other than current or previous shows the free field with its value.
