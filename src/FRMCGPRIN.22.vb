@@ -63,7 +63,7 @@ ScadenzaConto:
                     ' letter, number) are summed. Single quotes in the letter are doubled so the
                     ' filter string stays valid.
                     dRigaContr = dsPrin.Tables("PRINOT").Select("pn_riga > 0 AND " & _
-                                                                "pn_conto = " & edConto.Text & " AND " & _
+                                                                "pn_conto = " & CLN__STD.NTSCInt(edConto.Text).ToString & " AND " & _
                                                                 "pn_annpar = " & CLN__STD.NTSCInt(edAnnpar.Text).ToString & " AND " & _
                                                                 "pn_alfpar = '" & edAlfpar.Text.Replace("'", "''") & "' AND " & _
                                                                 "pn_numpar = " & CLN__STD.NTSCInt(edNumpar.Text).ToString)
