@@ -71,9 +71,9 @@ Partial Public Class FRMCGPRIN
                         Else
                             lbConto.Text = dttMastripi.Rows(0).Item("an_descr1").ToString
                         End If
+                        edCodpaga.Text = dttMastripi.Rows(0).Item("an_codpag").ToString
+                        edCodbanc.Text = dttMastripi.Rows(0).Item("an_codbanc").ToString
                     End If
-                    edCodpaga.Text = dttMastripi.Rows(0).Item("an_codpag").ToString
-                    edCodbanc.Text = dttMastripi.Rows(0).Item("an_codbanc").ToString
                     dttMastripi.Clear()
                 Else
                     lbConto.Text = ""

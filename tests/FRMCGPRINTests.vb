@@ -183,7 +183,11 @@ Public Class FRMCGPRINTests
       Assert.Contains(oApp.Messages, Function(m) m.Contains("non è ammessa"))
       Assert.Equal(0, frm.oClePrin.dttTabcauc.Rows.Count)
 
+      ' the causale proposes an account that is no longer in the chart of accounts
+      oApp.DbExec("UPDATE TABCAUC SET tb_contocf = 11999999 WHERE tb_codcauc = 1")
+      Dim nMessaggi As Integer = oApp.Messages.Count
       Valida(frm.edCausale, "1", AddressOf frm.edCausale_Validated)
+      Assert.Empty(oApp.Messages.Skip(nMessaggi))
       Valida(frm.edConto, "99999999", AddressOf frm.edConto_Validated)
       Assert.Contains(oApp.Messages, Function(m) m.Contains("Conto 99999999 inesistente"))
       Assert.Equal("", frm.lbConto.Text)
