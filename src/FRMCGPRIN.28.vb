@@ -57,9 +57,9 @@ Partial Public Class FRMCGPRIN
       End Select
 
       If bGrassetto Then e.Appearance.Font = New Font(e.Appearance.Font, FontStyle.Bold)
-      ' The style argument is not combined with the existing one, so a cell that is both bold and
-      ' struck ends up with strikeout only.
-      If bBarrato Then e.Appearance.Font = New Font(e.Appearance.Font, FontStyle.Strikeout)
+      ' The strikeout style is combined with the existing one, so a cell that is both bold and
+      ' struck keeps both styles.
+      If bBarrato Then e.Appearance.Font = New Font(e.Appearance.Font, e.Appearance.Font.Style Or FontStyle.Strikeout)
     Catch ex As Exception
       Dim strErr As String = CLN__STD.GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
     End Try
