@@ -28,6 +28,12 @@ Partial Public Class FRMCGPRIN
 			If Not e.TipoEvento.Length >= 10 Then Exit Sub
 			strEventi = e.TipoEvento.Split(New Char() {"|"})
 			For l_i = 0 To strEventi.Length - 1
+				If Not IsNothing(frmSelFile) Then frmSelFile.Dispose()
+				If Not IsNothing(frmGest) Then frmGest.Dispose()
+				If Not IsNothing(frmPefa) Then frmPefa.Dispose()
+				If Not IsNothing(frmPriPa) Then frmPriPa.Dispose()
+				If Not IsNothing(frmAnpe) Then frmAnpe.Dispose()
+				If Not IsNothing(frmSedi) Then frmSedi.Dispose()
 				Select Case strEventi(l_i).Substring(0, 10)
 					Case "CALC_SCAD:" 'Gestione scadenze, conto principale
 						If edTotdoc.Enabled And edTotdoc.Visible Then
