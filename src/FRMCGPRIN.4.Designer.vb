@@ -490,7 +490,7 @@ Partial Class FRMCGPRIN
         '
         'edAlfpro1
         '
-        Me.edAlfpro1.Cursor = System.Windows.Forms.Cursors.SizeNWSE
+        Me.edAlfpro1.Cursor = System.Windows.Forms.Cursors.Default
         Me.edAlfpro1.EditValue = ""
         Me.edAlfpro1.Location = New System.Drawing.Point(196, 3)
         Me.edAlfpro1.Name = "edAlfpro1"
