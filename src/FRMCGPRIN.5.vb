@@ -498,7 +498,7 @@ Partial Public Class FRMCGPRIN
     'edTotimp
     '
     Me.edTotimp.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-    Me.edTotimp.Cursor = System.Windows.Forms.Cursors.SizeNWSE
+    Me.edTotimp.Cursor = System.Windows.Forms.Cursors.Default
     Me.edTotimp.EditValue = "0"
     Me.edTotimp.Enabled = False
     Me.edTotimp.Location = New System.Drawing.Point(676, 176)
