@@ -125,7 +125,7 @@ Partial Class FRMCGSPRO
         '
         'edNumereg
         '
-        Me.edNumereg.Cursor = System.Windows.Forms.Cursors.SizeNWSE
+        Me.edNumereg.Cursor = System.Windows.Forms.Cursors.Default
         Me.edNumereg.EditValue = "1"
         Me.edNumereg.Location = New System.Drawing.Point(100, 27)
         Me.edNumereg.Name = "edNumereg"
