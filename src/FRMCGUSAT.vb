@@ -226,7 +226,7 @@ Public Class FRMCGUSAT
 
             ' An empty code on a negative handle means a new row, so the view scrolls back to the
             ' code column.
-            If Me.grvUsat.GetFocusedRowCellValue(mu_codusat).ToString = "" And Me.grvUsat.FocusedRowHandle < 0 Then
+            If Convert.ToString(Me.grvUsat.GetFocusedRowCellValue(mu_codusat)) = "" And Me.grvUsat.FocusedRowHandle < 0 Then
                 Me.grvUsat.LeftCoord = 0
                 Me.grvUsat.FocusedColumn = Me.mu_codusat
             End If
