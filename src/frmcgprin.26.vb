@@ -336,8 +336,8 @@ Partial Public Class FRMCGPRIN
             End If
 
             ' The recalculation and deferred-VAT collection below run only when the currency total
-            ' is zero.
-            If NTSCDec(edTotdocv.Text) = 0 Then
+            ' is not zero.
+            If NTSCDec(edTotdocv.Text) <> 0 Then
                 dsPrin.AcceptChanges()
                 TotDarave(False)
                 If oClePrin.nIvaDiff = 2 And NTSCInt(edConto.Text) <> 0 And NTSCDec(edTotdoc.Text) > 0 Then
@@ -398,6 +398,7 @@ Partial Public Class FRMCGPRIN
 
             If oClePrin Is Nothing Then Exit Sub
             If oClePrin.bNonValidare Then Exit Sub
+            If oClePrin.bInApri Then Exit Sub
             If Not (oClePrin.edAnnpar_Validated(NTSCInt(edAnnpar.Text))) Then
                 edAnnpar.Text = NTSCStr(edAnnpar.OldEditValue)
             End If
