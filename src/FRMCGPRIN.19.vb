@@ -231,7 +231,7 @@ Partial Public Class FRMCGPRIN
                 ' Evidenzia che la riga è di tipo dare/avere
                 lbClifornlabel.Text &= " (" & oClePrin.strSegnoContoCf & ")"
 
-                dsPrin.Tables("PRINOT").Select("pn_riga > 0 AND pn_conto = " & edConto.Text & " AND pn_annpar = " & NTSCInt(edAnnpar.Text).ToString & " AND pn_alfpar = '" & edAlfpar.Text & "' AND pn_numpar = " & NTSCInt(edNumpar.Text).ToString)
+                dsPrin.Tables("PRINOT").Select("pn_riga > 0 AND pn_conto = " & NTSCInt(edConto.Text).ToString & " AND pn_annpar = " & NTSCInt(edAnnpar.Text).ToString & " AND pn_alfpar = '" & edAlfpar.Text & "' AND pn_numpar = " & NTSCInt(edNumpar.Text).ToString)
 
                 ' Carica la tabella delle scadenze
                 drTmp = dsPrin.Tables("SCADEN").Select("sc_conto = " & NTSCInt(edConto.Text) & " AND sc_annpar = " & NTSCInt(edAnnpar.Text) & " AND sc_alfpar = " & CStrSQL(edAlfpar.Text) & " AND sc_numpar = " & NTSCInt(edNumpar.Text), "sc_numrata")
