@@ -1408,7 +1408,7 @@ Partial Class FRMCGPEFT
         Me.ed7numnot.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.ed7numnot.Size = New System.Drawing.Size(84, 20)
         Me.ed7numnot.TabIndex = 60
-        Me.ed7alfnot.Cursor = System.Windows.Forms.Cursors.SizeNWSE
+        Me.ed7alfnot.Cursor = System.Windows.Forms.Cursors.Default
         Me.ed7alfnot.Enabled = False
         Me.ed7alfnot.Location = New System.Drawing.Point(178, 30)
         Me.ed7alfnot.Name = "ed7alfnot"
@@ -1573,7 +1573,7 @@ Partial Class FRMCGPEFT
         Me.ed7impopr.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.ed7impopr.Size = New System.Drawing.Size(112, 20)
         Me.ed7impopr.TabIndex = 62
-        Me.ed7regsos.Cursor = System.Windows.Forms.Cursors.SizeNWSE
+        Me.ed7regsos.Cursor = System.Windows.Forms.Cursors.Default
         Me.ed7regsos.Location = New System.Drawing.Point(212, 94)
         Me.ed7regsos.Name = "ed7regsos"
         Me.ed7regsos.NTSDbField = ""

@@ -738,7 +738,7 @@ Partial Class FRMCGPRFT
         '
         'edPercRit
         '
-        Me.edPercRit.Cursor = System.Windows.Forms.Cursors.SizeNWSE
+        Me.edPercRit.Cursor = System.Windows.Forms.Cursors.Default
         Me.edPercRit.Enabled = False
         Me.edPercRit.Location = New System.Drawing.Point(133, 119)
         Me.edPercRit.Name = "edPercRit"

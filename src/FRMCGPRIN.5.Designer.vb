@@ -41,7 +41,7 @@ Partial Class FRMCGPRIN
     '
     'edTotDare
     '
-    Me.edTotDare.Cursor = System.Windows.Forms.Cursors.SizeNWSE
+    Me.edTotDare.Cursor = System.Windows.Forms.Cursors.Default
     Me.edTotDare.EditValue = "0"
     Me.edTotDare.Enabled = False
     Me.edTotDare.Location = New System.Drawing.Point(77, 26)

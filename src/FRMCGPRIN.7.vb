@@ -164,7 +164,7 @@ Partial Public Class FRMCGPRIN
         '
         'edAlfdoc
         '
-        Me.edAlfdoc.Cursor = System.Windows.Forms.Cursors.SizeNWSE
+        Me.edAlfdoc.Cursor = System.Windows.Forms.Cursors.Default
         Me.edAlfdoc.EditValue = ""
         Me.edAlfdoc.Location = New System.Drawing.Point(479, 0)
         Me.edAlfdoc.Name = "edAlfdoc"
@@ -361,7 +361,7 @@ Partial Public Class FRMCGPRIN
         '
         'edDatreg
         '
-        Me.edDatreg.Cursor = System.Windows.Forms.Cursors.SizeNWSE
+        Me.edDatreg.Cursor = System.Windows.Forms.Cursors.Default
         Me.edDatreg.EditValue = "09/07/2006"
         Me.edDatreg.Location = New System.Drawing.Point(443, 6)
         Me.edDatreg.Name = "edDatreg"
