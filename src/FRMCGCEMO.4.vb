@@ -99,7 +99,7 @@ Partial Public Class FRMCGCEMO
     Public Overridable Sub grvCemo_NTSFocusedRowChanged(ByVal sender As System.Object, ByVal e As DevExpress.XtraGrid.Views.Base.FocusedRowChangedEventArgs) Handles grvCemo.NTSFocusedRowChanged
         Try
             ' A row without an asset code sends focus back to the first column.
-            If NTSCInt(grvCemo.GetFocusedRowCellValue(Me.me_codcesp).ToString.Trim) = 0 Then grvCemo.NTSMoveFirstColunn()
+            If NTSCInt(Convert.ToString(grvCemo.GetFocusedRowCellValue(Me.me_codcesp)).Trim) = 0 Then grvCemo.NTSMoveFirstColunn()
             AbilitaControllifuoriGriglia()
         Catch ex As Exception
             Dim strRet As String = GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
@@ -186,7 +186,7 @@ Partial Public Class FRMCGCEMO
             If grvCemo.FocusedColumn.Name <> "me_riga" Then
                 ' A row with me_riga equal to 0 unbinds the bottom fields and resets them to 0 or
                 ' blank, so they never show another row's data.
-                If NTSCInt(grvCemo.GetFocusedRowCellValue(Me.me_riga).ToString.Trim) = 0 Then
+                If NTSCInt(Convert.ToString(grvCemo.GetFocusedRowCellValue(Me.me_riga)).Trim) = 0 Then
                     NTSFormClearDataBinding(Me)
                     pnBottom.Enabled = False
                     edDescr.Text = ""

@@ -355,7 +355,7 @@ Partial Public Class FRMCGPRIN
 
             ' On the new-row line, focus goes to the first entry column in visible order: the VAT
             ' code, the currency taxable amount if visible, or else the taxable amount.
-            If Me.grvIva.GetFocusedRowCellValue(MI_CODIVA).ToString = "" And Me.grvIva.FocusedRowHandle < 0 Then
+            If Convert.ToString(Me.grvIva.GetFocusedRowCellValue(MI_CODIVA)) = "" And Me.grvIva.FocusedRowHandle < 0 Then
 
                 'Imposta la colonna su cui posizionarsi in inserimento
                 Me.grvIva.LeftCoord = 0
@@ -544,7 +544,7 @@ Partial Public Class FRMCGPRIN
                 Exit Sub
             End If
 
-            If Me.grvIva.GetFocusedRowCellValue(MI_CODIVA).ToString = "" And Me.grvIva.FocusedRowHandle < 0 Then
+            If Convert.ToString(Me.grvIva.GetFocusedRowCellValue(MI_CODIVA)) = "" And Me.grvIva.FocusedRowHandle < 0 Then
 
                 'Imposta la colonna su cui posizionarsi in inserimento
                 Me.grvIva.LeftCoord = 0
