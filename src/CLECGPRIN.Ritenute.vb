@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Withholding taxes (RITENUT and its payments PAGCOMP) and professionals (PRFATT invoices and PRINCPAG collections
-''' and payments) of a registration (step 6). The withholding and the professional's invoice belong to row 1 of the
+''' and payments) of a registration. The withholding and the professional's invoice belong to row 1 of the
 ''' registration (the customer/supplier row, which the dialogs open for an invoice); payments and collections to
 ''' their own row.
 ''' </summary>

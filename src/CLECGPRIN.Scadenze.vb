@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Due dates (SCADEN) of the open items: loaded with the registration and written with it, computed through the form
 ''' (CALC_SCAD), selected for payments and collections (also from a bill batch and from BancoPosta, MAV and PVR files)
-''' and settled by the rows of the payment; import of a PVR slip (step 5).
+''' and settled by the rows of the payment; import of a PVR slip.
 ''' </summary>
 Partial Public Class CLECGPRIN
 

@@ -98,7 +98,7 @@ Public Class CespitiTests
       Dim drMov As DataRow = frm.dsPrin.Tables("MOVCESP").Rows(0)
       Assert.Equal(1000D, CDec(drMov!me_civvalore))
 
-      ' the causale's prompt opens the asset card (J21) before the save
+      ' the causale's prompt opens the asset card before the save
       Dim frmCard As FRMSTANDIN = Nothing
       AlProssimo(Of FRMSTANDIN)(Sub(f) frmCard = f)
       Dim nNumreg As Integer = Salva(frm)

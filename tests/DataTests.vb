@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Database, settings, code checks, lookups, licence and program start (issue 4).</summary>
+''' <summary>Database, settings, code checks, lookups, licence and program start.</summary>
 Public Class DataTests
    Inherits TestBase
 

@@ -1,6 +1,6 @@
 Imports SytaVan.Stubs
 
-''' <summary>Due dates, payments from due dates and open items (step 5) through FRMCGPRIN and the dialogs it opens.</summary>
+''' <summary>Due dates, payments from due dates and open items through FRMCGPRIN and the dialogs it opens.</summary>
 Public Class ScadenzeTests
    Inherits TestBase
 
@@ -59,7 +59,7 @@ Public Class ScadenzeTests
       Assert.Equal({610D, 610D}, dt.Rows.Cast(Of DataRow).Select(Function(r) CDec(r!sc_importo)).ToArray)
       Assert.Equal(5, CInt(dt.Rows(0)!sc_tippaga))
 
-      ' J13: the schedule of the opened invoice, changed in the manager and saved with it
+      ' the schedule of the opened invoice, changed in the manager and saved with it
       frm.edNumreg.Text = nNumreg.ToString
       frm.tlbApri_ItemClick(frm.tlbApri, Nothing)
       Assert.Equal("2", frm.edCodpaga.Text)
@@ -94,7 +94,7 @@ Public Class ScadenzeTests
       Assert.Equal(nIncasso, CInt(dt.Rows(0)!sc_rgsaldato))
       Assert.Equal("N", dt.Rows(1)!sc_flsaldato.ToString)
 
-      ' J16: the open-item lookup on the row shows the residual and links it
+      ' the open-item lookup on the row shows the residual and links it
       Nuova(frm, 30)
       Dim dr As DataRow = Riga(frm, CLIENTE, 0, 0)
       frm.grvContr.FocusedColumn = frm.pn_numpar
