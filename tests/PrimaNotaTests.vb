@@ -38,7 +38,7 @@ Public Class PrimaNotaTests
 
    <Fact>
    Public Sub RigheSenzaImporto_NonSalvate_RegistrazioneSenzaRigheRifiutata()
-      Dim frm As FRMCGPRIN = ApriForm(1 Or 1048576)
+      Dim frm As FRMCGPRIN = ApriForm(1 Or MOD_RITENUTE)
       Dim nNumreg As Integer = Fattura(frm, 1, 11000002, 200D)
       Digita(frm, 0, frm.pn_avere, 200D)
       frm.tlbSalva_ItemClick(frm.tlbSalva, Nothing)
@@ -54,7 +54,7 @@ Public Class PrimaNotaTests
    Public Sub CompensaAcconti_DallaRigaVuota_SenzaErrori()
       Registra("01/02/2026", 900, 2, 11000001, "A", 61D, 87, 40000001, "D", 61D, 0)
       Registra("02/02/2026", 901, 9999, 11000001, "A", 100D, 88, 10200001, "D", 100D, 0)
-      Dim frm As FRMCGPRIN = ApriForm(1 Or 1048576)
+      Dim frm As FRMCGPRIN = ApriForm(1 Or MOD_RITENUTE)
       Fattura(frm, 1, 11000001, 200D)
       Digita(frm, 0, frm.pn_avere, 200D)
       AlProssimo(Of FRMCGHLSC)(Sub(f)
@@ -72,7 +72,7 @@ Public Class PrimaNotaTests
    <Fact>
    Public Sub Apri_LaTestataMostraLaDataDellaRegistrazione()
       Registra("10/06/2026", 3, 40, 10200001, "D", 50D, 0, 10100001, "A", 50D, 0)
-      Dim frm As FRMCGPRIN = ApriForm(1 Or 1048576)
+      Dim frm As FRMCGPRIN = ApriForm(1 Or MOD_RITENUTE)
       frm.edDatreg.Text = "20/06/2026"
       frm.edNumreg.Text = "3"
       frm.tlbApri_ItemClick(frm.tlbApri, Nothing)
@@ -86,7 +86,7 @@ Public Class PrimaNotaTests
       Registra("01/02/2026", 902, 1, 11000001, "D", 110D, 1, 40000001, "A", 100D, 0, 24000001, "A", 10D, 0)
       oApp.DbExec("INSERT INTO MOVIVA (codditt, mi_datreg, mi_numreg, mi_riga, mi_codiva) VALUES ('DEMO', '2026-02-01 00:00:00', 901, 1, 4), " &
                   "('DEMO', '2026-02-01 00:00:00', 901, 2, 22), ('DEMO', '2026-02-01 00:00:00', 902, 1, 10)")
-      Dim frm As FRMCGPRIN = ApriForm(1 Or 1048576)
+      Dim frm As FRMCGPRIN = ApriForm(1 Or MOD_RITENUTE)
       Fattura(frm, 11, 20000001, 100D)
       frm.grIva.Focus()
       frm.grvIva.FocusedColumn = frm.MI_CODIVA
@@ -99,7 +99,7 @@ Public Class PrimaNotaTests
 
    <Fact>
    Public Sub FatturaConRitenuta_LaRigaFornitoreHaIlTipoMovimentoDellaCausale()
-      Dim frm As FRMCGPRIN = ApriForm(1 Or 1048576)
+      Dim frm As FRMCGPRIN = ApriForm(1 Or MOD_RITENUTE)
       Dim nNumreg As Integer = Fattura(frm, 21, 20000032, 1000D)
       AlProssimo(Of FRMCGPEFT)(Sub(d) d.cmdOk.PerformClick())
       Digita(frm, 30000002, frm.pn_dare, 1000D)
@@ -114,7 +114,7 @@ Public Class PrimaNotaTests
       oApp.DbExec("INSERT INTO SCADEN (codditt, sc_conto, sc_annpar, sc_numpar, sc_numrata, sc_datsca, sc_importo) VALUES ('DEMO', 11000001, 2026, 15, 1, '2026-04-09 00:00:00', 610)")
       Dim strFile As String = IO.Path.Combine(strDir, "BancoPosta.txt")
       IO.File.WriteAllLines(strFile, {"0000123456782604158960000061000202600000001500141", "0000123456782604158960000061000202600000001500949"})
-      Dim frm As FRMCGPRIN = ApriForm(1 Or 1048576)
+      Dim frm As FRMCGPRIN = ApriForm(1 Or MOD_RITENUTE)
       Nuova(frm, 30)
       frm.grContr.Focus()
       AlProssimo(Of FRMCGFILE)(Sub(f)

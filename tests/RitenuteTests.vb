@@ -4,8 +4,6 @@ Imports DevExpress.XtraGrid
 Public Class RitenuteTests
    Inherits TestBase
 
-   Private Const MOD_RITENUTE As Integer = 1048576
-
    Private errDialogo As Exception
 
    ''' <summary>Acts on the next dialog of type T; a failed check inside it is kept for Verifica and the dialog is dropped.</summary>

@@ -100,6 +100,7 @@ Public MustInherit Class TestBase
    End Sub
 
    Protected Const DATREG As String = "10/03/2026"
+   Protected Const MOD_RITENUTE As Integer = 1048576
 
    ''' <summary>FRMCGPRIN opened behind the licence (general accounting and the modules nModuli, nModuliExt) on DATREG.</summary>
    Protected Function ApriForm(Optional ByVal nModuli As Integer = 1, Optional ByVal nModuliExt As Integer = 1024) As FRMCGPRIN
